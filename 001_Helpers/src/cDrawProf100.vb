@@ -168,7 +168,7 @@ Public Class cDrawProf100
             DrawDim(-SCF * Prof.b1 / 2, SCF * Prof.h / 4, SCF * Prof.tw, "HR", Prof.tw)
             DrawDim(SCF * Prof.b1 / 2 + [Gap08], 0, SCF * Prof.tf1, "VD", Prof.tf1)
 
-            DrawDim(SCF * (-Prof.b1 / 2 + Prof.tw + addr), SCF * (Prof.tf1 + 0.5 * Prof.r1), SCF * Prof.r1, "R4", Prof.r)
+            DrawDim(SCF * (-Prof.b1 / 2 + Prof.tw + addr), SCF * (Prof.tf1 + 0.5 * Prof.r1), SCF * Prof.r1, "R4", Prof.r1)
             DrawDim(-SCF * Prof.b1 / 2, SCF * 3 * Prof.h / 4, SCF * Prof.et, "HR", Prof.et)
             DrawCOG(SCF * (-Prof.b1 / 2 + Prof.et), SCF * Prof.h / 2)
         End If

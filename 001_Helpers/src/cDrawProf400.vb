@@ -141,7 +141,7 @@ Public Class cDrawProf400
                     If GlobalProfile.Prof.bmax > GlobalProfile.Prof.hmax Then
                         DrawDim(SCF * GlobalProfile.Prof.b1 / 4, 0, SCF * GlobalProfile.Prof.ezel, "V", Format(GlobalProfile.Prof.ezel, "#0.0"))
                     Else
-                        DrawDim(-SCF * GlobalProfile.Prof.b1 / 4, 0, SCF * GlobalProfile.Prof.ezel, "V", Format(GlobalProfile.Prof.ez, "#0.0"))
+                        DrawDim(-SCF * GlobalProfile.Prof.b1 / 4, 0, SCF * GlobalProfile.Prof.ezel, "V", Format(GlobalProfile.Prof.ezel, "#0.0"))
                     End If
                 End If
 

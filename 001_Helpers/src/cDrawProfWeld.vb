@@ -470,7 +470,7 @@ Public Class cDrawProfWeld
         pen1.CustomEndCap = capArrow
         ' The arc spans −30° to +30° of an ellipse 2L wide and h high that starts at −0.3L. That
         ' is its right-hand part, and it ends with the arrowhead at the lower point.
-        gr.DrawArc(pen1, -0.3 * L, 0, 2 * L, SCF * prof.h, -30, 60)
+        gr.DrawArc(pen1, -0.3F * L, 0, 2 * L, SCF * prof.h, -30, 60)
         gr.DrawString("My", Font_A12b, Blackbrush, 1.8 * L, 0.5 * SCF * prof.h)
 
         ' Draw shear force arrow VZ in cdText style
@@ -616,7 +616,7 @@ Public Class cDrawProfWeld
                 Dim pen1 = New Pen(Color.Black, 3)
                 Dim capArrow = New AdjustableArrowCap(5, 5)
                 pen1.CustomEndCap = capArrow
-                gr.DrawArc(pen1, -0.3 * L, 0, 2 * L, SCF * prof.h, -30, 60)
+                gr.DrawArc(pen1, -0.3F * L, 0, 2 * L, SCF * prof.h, -30, 60)
                 gr.DrawString("My", Font_A12b, Blackbrush, 1.8 * L, 0.5 * SCF * prof.h)
 
 

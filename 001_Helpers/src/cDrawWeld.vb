@@ -194,7 +194,7 @@ Public Class cDrawWeld
         DrawTextBox(textnow, 0.3 * lx - tsize.Width - Gap03, -0.9 * ly, "R", "W")
         ' The leader runs from the label to point 12 of the weld's curve, so that curve needs at
         ' least 13 points.
-        gr.DrawLine(BlackPen1, ScX * WeldFatList(idiameter)(12).x, -ScY * WeldFatList(idiameter)(12).y, 0.3 * lx, -0.9 * ly)
+        gr.DrawLine(BlackPen1, ScX * WeldFatList(idiameter)(12).x, -ScY * WeldFatList(idiameter)(12).y, 0.3F * lx, -0.9F * ly)
 
         ' The arrows turn 45° about (0.4lx, -0.4ly). With y pointing down on screen, the rotated
         ' +x points down-right, so the "R" arrow points toward the root failure label at lower
@@ -390,7 +390,7 @@ Public Class cDrawWeld
         ' the plate, and sweeps the groove angle clockwise on screen, up to the bevel.
         rad = 1.5 * dx / Math.Cos(GlobalSetupSteelWeld.SetupWeld.weldA_Grooveangle / ConvToDeg)
         rad = 1.1 * rad
-        gr.DrawArc(arrowPen, 3 * dx + 1.5 * dx - rad, 7 * dy - rad, 2 * rad, 2 * rad, 180, GlobalSetupSteelWeld.SetupWeld.weldA_Grooveangle)
+        gr.DrawArc(arrowPen, 3 * dx + 1.5F * dx - rad, 7 * dy - rad, 2 * rad, 2 * rad, 180, GlobalSetupSteelWeld.SetupWeld.weldA_Grooveangle)
 
         DrawDim(3 * dx, 7 * dy + Ext15, 1.5 * dx, "H", "s")
         DrawDim(2.5 * dx - s, 7 * dy + Ext15, 0.5 * dx, "HL", "z")
@@ -410,7 +410,7 @@ Public Class cDrawWeld
         rad = 1.1 * rad
         ' Here the arc starts at 0° and sweeps a negative angle, counter-clockwise on screen, to
         ' mirror weld A's arc.
-        gr.DrawArc(arrowPen, 7 * dx - 1.5 * dx - rad, 7 * dy - rad, 2 * rad, 2 * rad, 0, -GlobalSetupSteelWeld.SetupWeld.weldB_Grooveangle)
+        gr.DrawArc(arrowPen, 7 * dx - 1.5F * dx - rad, 7 * dy - rad, 2 * rad, 2 * rad, 0, -GlobalSetupSteelWeld.SetupWeld.weldB_Grooveangle)
 
     End Sub
     Sub DrawWeldGap()
@@ -456,7 +456,7 @@ Public Class cDrawWeld
         gr.DrawPolygon(BlackPen0, Point)
         ' tan 45° = 1, so the dash-dot line rises dx over dx. It marks the 45° throat direction,
         ' starting at the plate corner raised by the gap.
-        gr.DrawLine(DashDotPenRed2, 3 * dx, 7 * dy - gap, 2 * dx, 7 * dy - gap - dx * Math.Tan(45 / ConvToDeg))
+        gr.DrawLine(DashDotPenRed2, 3 * dx, 7 * dy - gap, 2 * dx, 7 * dy - gap - dx * CSng(Math.Tan(45 / ConvToDeg)))
         If Not GlobalSetupSteelWeld.SetupWeld.weldA_Gap = 0 Then
             gr.DrawLine(stressPenEblack, 4 * dx, 5 * dy, 4 * dx, 7 * dy - gap)
         End If
@@ -488,7 +488,7 @@ Public Class cDrawWeld
         gr.FillPolygon(WeldHatch, Point)
         gr.DrawPolygon(BlackPen0, Point)
 
-        gr.DrawLine(DashDotPenRed2, 7 * dx, 7 * dy - gap, 8 * dx, 7 * dy - gap - dx * Math.Tan(45 / ConvToDeg))
+        gr.DrawLine(DashDotPenRed2, 7 * dx, 7 * dy - gap, 8 * dx, 7 * dy - gap - dx * CSng(Math.Tan(45 / ConvToDeg)))
         gr.DrawLine(DashDotPen, 5 * dx, 2 * dy, 5 * dx, 9 * dy)
         If Not GlobalSetupSteelWeld.SetupWeld.weldB_Gap = 0 Then
             gr.DrawLine(stressPenEblack, 6 * dx, 5 * dy, 6 * dx, 7 * dy - gap)
@@ -546,105 +546,6 @@ Public Class cDrawWeld
                 DrawPPLeft(weld)
                 gr.TranslateTransform(-0.2 * dx - s, -2 * dy)
                 DrawWeldSymbol(weld, 0, 0, "UL")
-
-        End Select
-    End Sub
-
-    ''' <summary>
-    ''' Draws a weld symbol as a baseline 5 sz long through (X, Y), with a leader at one end and a
-    ''' tail fork at the other, chosen by pos. The type glyph sits at X, and its size text is
-    ''' measured so it ends at X.
-    ''' </summary>
-    Sub DrawWeldSymbol_old(weld As GlobalWeld.sWeld, X As Single, Y As Single, pos As String)
-        Dim rsize As SizeF
-        Dim dx, dy, sz, dtext As Single
-        Dim textnow As String
-        Dim sfBlack As New StringFormat
-        sfBlack.Alignment = StringAlignment.Center
-        sfBlack.LineAlignment = StringAlignment.Center
-
-        sz = Gap10
-
-        If pos = "UL" Then 'Weld root in first digit
-        Else 'Weld root in second digit
-        End If
-        dx = X
-        dy = Y
-        gr.DrawLine(BlackPen0, dx - 3 * sz, dy, dx + 2 * sz, dy)  'base line
-        Select Case pos
-            ' "UR" sends the leader down-left from the left end and puts the fork on the right.
-            ' "UL" mirrors this.
-            Case "UR"
-                gr.DrawLine(BlackPen0, dx - 3 * sz, dy, dx - 5 * sz, dy + 2 * sz)
-                gr.DrawLine(BlackPen0, dx + 2 * sz, dy, dx + 3 * sz, dy - sz)
-                gr.DrawLine(BlackPen0, dx + 2 * sz, dy, dx + 3 * sz, dy + sz)
-            Case "UL"
-                gr.DrawLine(BlackPen0, dx + 2 * sz, dy, dx + 4 * sz, dy + 2 * sz)
-                gr.DrawLine(BlackPen0, dx - 3 * sz, dy, dx - 4 * sz, dy - sz)
-                gr.DrawLine(BlackPen0, dx - 3 * sz, dy, dx - 4 * sz, dy + sz)
-        End Select
-        Select Case weld.type
-            ' A fillet draws its triangle both above and below the baseline, with text on both
-            ' sides; V draws only the upper half.
-            Case GlobalSetupSteelWeld.sWtype.Fillet 'fillet double 
-                gr.DrawLine(BlackPen0, dx, dy + sz, dx, dy - sz)    ' height , upset
-                gr.DrawLine(BlackPen0, dx + sz, dy, dx, dy - sz)
-                gr.DrawLine(BlackPen0, dx + sz, dy, dx, dy + sz)
-                textnow = "a" + Format(weld.aFW, ".#")
-                rsize = TextRenderer.MeasureText(textnow, Font)
-                dtext = rsize.Width
-                gr.DrawString(textnow, Font, Blackbrush, dx - dtext, dy - Ext10)
-                gr.DrawString(textnow, Font, Blackbrush, dx - dtext, dy)
-
-            Case GlobalSetupSteelWeld.sWtype.V 'Fillet
-                gr.DrawLine(BlackPen0, dx, dy, dx, dy - sz)    ' height , upset
-                gr.DrawLine(BlackPen0, dx + sz, dy, dx, dy - sz)
-                textnow = "a" + Format(weld.aFW, ".#")
-                rsize = TextRenderer.MeasureText(textnow, Font)
-                dtext = rsize.Width
-                gr.DrawString(textnow, Font, Blackbrush, dx - dtext, dy - Ext10)
-
-            Case GlobalSetupSteelWeld.sWtype.HV ' PP double
-                gr.DrawLine(BlackPen0, dx, dy + sz, dx, dy - sz)    ' height , upset
-                gr.DrawLine(BlackPen0, dx, dy - 0.4 * sz, dx + 0.6 * sz, dy - sz)
-                gr.DrawLine(BlackPen0, dx, dy + 0.4 * sz, dx + 0.6 * sz, dy + sz)
-                textnow = "s" + Format(weld.s, ".#")
-                rsize = TextRenderer.MeasureText(textnow, Font)
-                dtext = rsize.Width
-                gr.DrawString(textnow, Font, Blackbrush, dx - dtext, dy - Ext10)
-                gr.DrawString(textnow, Font, Blackbrush, dx - dtext, dy)
-
-                ' When z is non-zero, extra triangles with z text are drawn Gap13 above and below
-                ' the baseline.
-                If Not weld.z = 0 Then
-                    gr.DrawLine(BlackPen0, dx, dy - Gap13, dx, dy - Gap13 - sz)    ' height , upset
-                    gr.DrawLine(BlackPen0, dx, dy - Gap13 - sz, dx + sz, dy - Gap13)
-                    gr.DrawLine(BlackPen0, dx, dy - Gap13, dx + sz, dy - Gap13)
-                    gr.DrawLine(BlackPen0, dx, dy + Gap13, dx, dy + Gap13 + sz)    ' height , upset
-                    gr.DrawLine(BlackPen0, dx, dy + Gap13 + sz, dx + sz, dy + Gap13)
-                    gr.DrawLine(BlackPen0, dx, dy + Gap13, dx + sz, dy + Gap13)
-                    textnow = "z" + Format(weld.z, "#0.0")
-                    rsize = TextRenderer.MeasureText(textnow, Font)
-                    dtext = rsize.Width
-                    gr.DrawString(textnow, Font, Blackbrush, dx - dtext, dy - Gap13 - Gap10)
-                    gr.DrawString(textnow, Font, Blackbrush, dx - dtext, dy + Gap13)
-                End If
-            Case GlobalSetupSteelWeld.sWtype.PP 'weld PP
-                gr.DrawLine(BlackPen0, dx, dy, dx, dy - sz)    ' height , upset
-                gr.DrawLine(BlackPen0, dx, dy - 0.4 * sz, dx + 0.6 * sz, dy - sz)
-                textnow = "s" + Format(weld.s, "#0.0")
-                rsize = TextRenderer.MeasureText(textnow, Font)
-                dtext = rsize.Width
-                gr.DrawString(textnow, Font, Blackbrush, dx - dtext, dy - Ext10)
-                If Not weld.z = 0 Then
-                    gr.DrawLine(BlackPen0, dx, dy - Gap13, dx, dy - Gap13 - sz)    ' height , upset
-                    gr.DrawLine(BlackPen0, dx, dy - Gap13 - sz, dx + sz, dy - Gap13)
-                    gr.DrawLine(BlackPen0, dx, dy - Gap13, dx + sz, dy - Gap13)
-                    textnow = "z" + Format(weld.z, "#0.0")
-                    rsize = TextRenderer.MeasureText(textnow, Font)
-                    dtext = rsize.Width
-                    gr.DrawString(textnow, Font, Blackbrush, dx - dtext, dy - Gap13 - Gap10)
-                End If
 
         End Select
     End Sub
@@ -742,14 +643,14 @@ Public Class cDrawWeld
         dx1 = 2 * dx / nR
         xs = 3 * dx
         For i = 0 To nR
-            gr.DrawLine(stressPenEred, xs, 1.8 * dy, xs, 1.8 * dy - Gap15)
+            gr.DrawLine(stressPenEred, xs, 1.8F * dy, xs, 1.8F * dy - Gap15)
             xs += dx1
         Next
 
         gr.DrawString("Sig", Font, Blackbrush, 3 * dx - Ext20, 1.5 * dy - Ext10)
         ' The Tau arrow and label appear only for welds other than number 3.
         If Not weld.number = 3 Then
-            gr.DrawLine(stressPenEred, 5 * dx, 1.4 * dy, 5.7 * dx, 1.05 * dy)
+            gr.DrawLine(stressPenEred, 5 * dx, 1.4F * dy, 5.7F * dx, 1.05F * dy)
             gr.DrawString("Tau", Font, Blackbrush, 5.8 * dx, 0.5 * dy)
 
         End If
@@ -851,18 +752,18 @@ Public Class cDrawWeld
         Dim arrowHead As New System.Drawing.Drawing2D.AdjustableArrowCap(3, 3)
         'and Add the customCap to the pen….
         arrowPen.CustomEndCap = arrowHead
-        gr.DrawLine(arrowPen, -0.5 * sz, -sz, -0.5 * sz, -sz - Ext30)
+        gr.DrawLine(arrowPen, -0.5F * sz, -sz, -0.5F * sz, -sz - Ext30)
         gr.DrawString("F", Font_A12b, Blackbrush, -0.5 * sz + Gap05, -sz - 2 * Ext20)
 
-        gr.DrawLine(arrowPen, -0.5 * sz, -sz, -0.5 * sz + 0.2 * sz, -sz - 0.1 * sz)
+        gr.DrawLine(arrowPen, -0.5F * sz, -sz, -0.5F * sz + 0.2F * sz, -sz - 0.1F * sz)
         gr.DrawString("V", Font_A12b, Blackbrush, -0.5 * sz + 0.2 * sz, -sz - 0.1 * sz - Ext10)
 
         ' At 45° from the root corner, the throat line is sz/√2 long (212 px for sz = 300) and
         ' meets the hypotenuse; the Gap04 ticks form a right-angle mark there.
         gr.RotateTransform(45)
-        gr.DrawLine(RedPen1, 0, 0, -sz / 1.4142, 0)
-        gr.DrawLine(RedPen1, -sz / 1.4142 + Gap04, 0, -sz / 1.4142 + Gap04, Gap04)
-        gr.DrawLine(RedPen1, -sz / 1.4142 + Gap04, Gap04, -sz / 1.4142, Gap04)
+        gr.DrawLine(RedPen1, 0, 0, -sz / 1.4142F, 0)
+        gr.DrawLine(RedPen1, -sz / 1.4142F + Gap04, 0, -sz / 1.4142F + Gap04, Gap04)
+        gr.DrawLine(RedPen1, -sz / 1.4142F + Gap04, Gap04, -sz / 1.4142F, Gap04)
         DrawDim(-0.707 * sz, -dy, 0.707 * sz, "H", "a")
         gr.RotateTransform(-45)
         If Not weldC1.nStep Then
@@ -924,10 +825,10 @@ Public Class cDrawWeld
         Dim arrowHead As New System.Drawing.Drawing2D.AdjustableArrowCap(3, 3)
         'and Add the customCap to the pen….
         arrowPen.CustomEndCap = arrowHead
-        gr.DrawLine(arrowPen, -0.5 * s, -dh, -0.5 * s, -dh - Ext30)
+        gr.DrawLine(arrowPen, -0.5F * s, -dh, -0.5F * s, -dh - Ext30)
         gr.DrawString("F", Font_A12b, Blackbrush, -0.5 * s + Gap05, -dh - 2 * Ext20)
 
-        gr.DrawLine(arrowPen, -0.5 * s, -dh, -0.5 * s + 0.2 * s, -dh - 0.1 * s)
+        gr.DrawLine(arrowPen, -0.5F * s, -dh, -0.5F * s + 0.2F * s, -dh - 0.1F * s)
         gr.DrawString("V", Font_A12b, Blackbrush, -0.5 * s + 0.2 * s, -dh - 0.1 * s)
 
         ' The throat line is turned by betaPP and drawn aa long on the same scale as s, then the

@@ -1,0 +1,7 @@
+Namespace Material
+
+    Public Class frmMaterial
+
+    End Class
+
+End Namespace

@@ -1,0 +1,7 @@
+Namespace Profile
+
+    Public Class frmProfile
+
+    End Class
+
+End Namespace

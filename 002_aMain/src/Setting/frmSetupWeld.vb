@@ -1,0 +1,7 @@
+Namespace Setting
+
+    Public Class frmSetupWeld
+
+    End Class
+
+End Namespace

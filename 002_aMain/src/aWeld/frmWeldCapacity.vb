@@ -1,0 +1,7 @@
+Namespace aWeld
+
+    Public Class frmWeldCapacity
+
+    End Class
+
+End Namespace

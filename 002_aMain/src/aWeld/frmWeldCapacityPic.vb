@@ -1,0 +1,7 @@
+Namespace aWeld
+
+    Public Class frmWeldCapacityPic
+
+    End Class
+
+End Namespace

@@ -1,0 +1,7 @@
+Namespace aWeld
+
+    Public Class frmWeldDetail
+
+    End Class
+
+End Namespace

@@ -1,0 +1,7 @@
+Namespace aWeld
+
+    Public Class frmWeldDetailPic
+
+    End Class
+
+End Namespace

@@ -1,0 +1,7 @@
+Namespace aWeld
+
+    Public Class frmWeldFatigue
+
+    End Class
+
+End Namespace

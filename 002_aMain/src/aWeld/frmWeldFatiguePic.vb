@@ -1,0 +1,7 @@
+Namespace aWeld
+
+    Public Class frmWeldFatiguePic
+
+    End Class
+
+End Namespace

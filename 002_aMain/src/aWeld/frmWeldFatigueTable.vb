@@ -1,0 +1,7 @@
+Namespace aWeld
+
+    Public Class frmWeldFatigueTable
+
+    End Class
+
+End Namespace

@@ -1,0 +1,7 @@
+Namespace aWeld
+
+    Public Class frmWeldJoint
+
+    End Class
+
+End Namespace

@@ -1,0 +1,7 @@
+Namespace aWeld
+
+    Public Class frmWeldJointPic
+
+    End Class
+
+End Namespace

@@ -1,0 +1,7 @@
+Namespace aWeld
+
+    Public Class frmWeldJointTable
+
+    End Class
+
+End Namespace

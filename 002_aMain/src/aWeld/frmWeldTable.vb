@@ -1,0 +1,7 @@
+Namespace aWeld
+
+    Public Class frmWeldTable
+
+    End Class
+
+End Namespace

@@ -1,0 +1,26 @@
+Imports Globals
+Imports Globals.GlobalMain.Main
+
+''' <summary>
+''' Asks for the licence code when the program finds no valid licence file. A valid code is
+''' written to the licence file and sets LicCheck; Cancel ends the program.
+''' </summary>
+Public Class frmLicense
+
+    Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
+        Dim code As String = txtCode.Text.Trim()
+        If code = "" OrElse Not Helpers.License.checkLicense(code) Then
+            MsgBox("The licence code is not valid.", MsgBoxStyle.Exclamation, "Licence")
+            Exit Sub
+        End If
+        My.Computer.FileSystem.WriteAllText(ProgramDatafolder & LicenseFile, code, False)
+        LicCheck = True
+        Me.Close()
+    End Sub
+
+    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
+        Application.Exit()
+        Environment.Exit(0)
+    End Sub
+
+End Class
