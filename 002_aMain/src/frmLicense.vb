@@ -3,7 +3,7 @@ Imports Globals.GlobalMain.Main
 
 ''' <summary>
 ''' Asks for the licence code when the program finds no valid licence file. A valid code is
-''' written to the licence file and sets LicCheck; Cancel ends the program.
+''' written to the licence file and sets LicCheck; closing without one ends the program.
 ''' </summary>
 Public Class frmLicense
 
@@ -19,8 +19,18 @@ Public Class frmLicense
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        Application.Exit()
-        Environment.Exit(0)
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Closed without a valid code (Cancel or the window's close box): the program ends the way
+    ''' frmMain's Exit does.
+    ''' </summary>
+    Private Sub frmLicense_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        If Not LicCheck Then
+            Application.Exit()
+            Environment.Exit(0)
+        End If
     End Sub
 
 End Class
