@@ -1,6 +1,56 @@
+Imports Globals
+Imports Globals.GlobalMain.Main
+
 Namespace aWeld
 
+    ''' <summary>
+    ''' Input of the fatigue weld weldDF: type HV or PP, plate thickness t, penetration s, leg z on
+    ''' the base plate and plate stress Sig.
+    ''' </summary>
     Public Class frmWeldFatigue
+
+        Private Sub frmWeldFatigue_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+            cboType.SelectedIndex = If(weldDF.type = sWtype.PP, 1, 0)
+            txtt.Text = weldDF.t
+            txts.Text = weldDF.s
+            txtz.Text = weldDF.z
+            txtSig.Text = weldDF.Sig
+            If Not ResultsOK Then
+                CalcWeldFatigue()
+                ResultsOK = True
+            End If
+        End Sub
+
+        Private Sub btnCalculate_Click(sender As Object, e As EventArgs) Handles btnCalculate.Click
+            For Each txt As TextBox In {txtt, txts, txtz, txtSig}
+                If Not IsNumeric(txt.Text) Then
+                    MsgBox(txt.Tag & " is not a number.", MsgBoxStyle.Exclamation, "Weld-Fatigue")
+                    Exit Sub
+                End If
+            Next
+            weldDF.type = If(cboType.SelectedIndex = 1, sWtype.PP, sWtype.HV)
+            weldDF.t = CSng(txtt.Text)
+            weldDF.s = CSng(txts.Text)
+            weldDF.z = CSng(txtz.Text)
+            weldDF.Sig = CSng(txtSig.Text)
+            CalcWeldFatigue()
+            ' The main window and its docked forms: under Mono Me.TopLevelControl.Refresh() repaints
+            ' only the main window's direct children, not the picture and table docked deeper.
+            For Each frm As Form In Application.OpenForms
+                frm.Refresh()
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' Section 4.2 on weldDF, then DrawWeldFatigue over an off-screen bitmap: only that drawer
+        ''' sets the toe/root verdict UF_DNV (weldDF by reference), which the table shows.
+        ''' </summary>
+        Sub CalcWeldFatigue()
+            CalcWeldDetail(weldDF)
+            Dim bmp As New Bitmap(400, 300)
+            Dim drw As New Helpers.cDrawWeld(bmp, FontSize, Graphics.FromImage(bmp))
+            drw.DrawWeldFatigue(weldDF)
+        End Sub
 
     End Class
 

@@ -30,6 +30,7 @@ Namespace aWeld
             Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
             Me.ClientSize = New System.Drawing.Size(400, 300)
             Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+            Me.ResizeRedraw = True
             Me.Name = "frmWeldFatiguePic"
             Me.Text = "frmWeldFatiguePic"
             Me.ResumeLayout(False)

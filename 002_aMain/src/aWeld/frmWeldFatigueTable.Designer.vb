@@ -30,6 +30,8 @@ Namespace aWeld
             Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
             Me.ClientSize = New System.Drawing.Size(400, 300)
             Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
+            Me.AutoScroll = True
+            Me.ResizeRedraw = True
             Me.Name = "frmWeldFatigueTable"
             Me.Text = "frmWeldFatigueTable"
             Me.ResumeLayout(False)
