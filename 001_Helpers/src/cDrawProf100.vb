@@ -57,7 +57,7 @@ Public Class cDrawProf100
                 ' interior, so the hatch must come first.
                 gr.FillPath(Brushes.White, path2) ' to put holes
                 gr.DrawPath(Pens.Blue, path2)
-            Case 161 To 163 ' L rolled
+            Case 161 To 164 ' L rolled
                 PrepareDrawLrolled(prof)
                 ' The appended shift moves the angle left by half its width b before it is filled.
                 ' The angle dimensions below are drawn in this shifted frame, and the opposite
@@ -179,13 +179,13 @@ Public Class cDrawProf100
             DrawDim(-SCF * Prof.b1 / 2 - [Ext20], 0, SCF * Prof.h, "V", "h")
             DrawDim(-SCF * Prof.b1 / 2, SCF * Prof.h / 4, SCF * Prof.tw, "HR", "tw")
 
-            ' The outer corner radius label is anchored 0.2 r2 in from the corner at (b1/2, -h/2).
-            DrawDim(SCF * (Prof.b1 / 2 - 0.2 * Prof.r2), -SCF * (Prof.h / 2 - 0.2 * Prof.r2), SCF * Prof.r2, "R1", "ro")
+            ' The outer corner radius label is anchored 0.2 r2 in from the corner at (b1/2, 0).
+            DrawDim(SCF * (Prof.b1 / 2 - 0.2 * Prof.r2), SCF * 0.2 * Prof.r2, SCF * Prof.r2, "R1", "ro")
         Else
             DrawDim(-SCF * Prof.b1 / 2, SCF * Prof.h + [Ext20], SCF * Prof.b1, "H", Prof.b1)
             DrawDim(-SCF * Prof.b1 / 2 - [Ext20], 0, SCF * Prof.h, "V", Prof.h)
             DrawDim(-SCF * Prof.b1 / 2, SCF * Prof.h / 4, SCF * Prof.tw, "HR", Prof.tw)
-            DrawDim(SCF * (Prof.b1 / 2 - 0.2 * Prof.r2), -SCF * (Prof.h / 2 - 0.2 * Prof.r2), SCF * Prof.r2, "R1", Prof.r2)
+            DrawDim(SCF * (Prof.b1 / 2 - 0.2 * Prof.r2), SCF * 0.2 * Prof.r2, SCF * Prof.r2, "R1", Prof.r2)
 
             DrawCOG(0, SCF * Prof.h / 2)
         End If

@@ -202,7 +202,7 @@ Public Class cDrawProfWeld
                 'Draw weld #1, below profile
                 DrawWeldSymbol(weld1, 0, SCF * prof.h + Gap05, "DL")
                 ' Both symbols here use weld1; this branch never uses weld2.
-                DrawWeldSymbol(weld1, SCF * (-prof.b1 / 2 + prof.tw) + Gap05, SCF * prof.h / 2, "UR")
+                DrawWeldSymbol(weld1, SCF * prof.tw / 2 + Gap05, SCF * prof.h / 2, "UR")
 
                 For ii = 0 To prof.stressPoint.Count - 1
                     DrawLeaderPoint(ii + 1, Font,

@@ -40,11 +40,6 @@ Public MustInherit Class cDrawUtility
     ''' The profile of the last PrepareDrawProfile, named by DrawProfId.
     ''' </summary>
     Private profA As GlobalProfile.sProf
-    ''' <summary>
-    ''' While a "DL" weld symbol is drawn: the transform before its mirror, and its baseline.
-    ''' </summary>
-    Private symbolBase As Matrix
-    Private symbolY As Single
 
     ''' <summary>
     ''' Without a target: a 400 by 400 bitmap of its own, font size 10.
@@ -92,12 +87,22 @@ Public MustInherit Class cDrawUtility
                 W = prof.d : H = prof.d
             Case 161 To 164
                 W = prof.b : H = prof.h
-            Case 401 To 411
-                W = Math.Max(prof.plb, Math.Max(Math.Max(prof.b1, prof.b2), 2 * prof.stb))
-                H = prof.plt + Math.Max(prof.sth, prof.h)
+            Case 411
+                ' plate plb by plt over an I of flanges b1 and b2, h high
+                W = Math.Max(prof.plb, Math.Max(prof.b1, prof.b2)) : H = prof.plt + prof.h
+            Case 401 To 410
+                ' plate plb by plt over a stiffener sth high, stb wide
+                W = Math.Max(prof.plb, 2 * prof.stb) : H = prof.plt + prof.sth
             Case 501, 502
-                W = prof.ymax - prof.ymin : H = prof.zmax - prof.zmin
-                y0 = prof.ymin
+                ' The drawer centres the section on the middle of ymin..ymax, z up from zmin to
+                ' zmax; it also marks the model origin and the shear centre, which may lie outside.
+                Dim y1 As Single = Math.Min(prof.ymin, 0), y2 As Single = Math.Max(prof.ymax, 0)
+                Dim z1 As Single = Math.Min(prof.zmin, 0)
+                If prof.Id = 502 Then
+                    y1 = Math.Min(y1, prof.eys) : y2 = Math.Max(y2, prof.eys) : z1 = Math.Min(z1, prof.ezs)
+                End If
+                W = y2 - y1 : H = prof.zmax - z1
+                y0 = y1 - (prof.ymax + prof.ymin) / 2
                 Return
             Case Else
                 W = Math.Max(prof.b, Math.Max(prof.b1, prof.b2)) : H = prof.h
@@ -123,9 +128,9 @@ Public MustInherit Class cDrawUtility
             ax = bmpA.Width / 2
             aw = bmpA.Width / 2
         End If
-        Dim mx As Single = 2 * Ext30 + Ext20
-        Dim my As Single = 2 * Ext30 + FontHeight + Ext20
-        SCF = Math.Max(0.01F, Math.Min((aw - 2 * mx) / W, (bmpA.Height - 2 * my) / H))
+        ' room on every side for the dimension texts and, above, the profile name
+        Dim mg As Single = Ext40 + FontHeight + Gap05
+        SCF = Math.Max(0.01F, Math.Min((aw - 2 * mg) / W, (bmpA.Height - 2 * mg) / H))
         Dim localX As Single = ax + aw / 2 - SCF * (y0 + W / 2)
         Dim localY As Single = (bmpA.Height - SCF * H) / 2
         Dim m As Matrix = gr.Transform
@@ -297,10 +302,11 @@ Public MustInherit Class cDrawUtility
                 AddRect(n, -(b1 / 2 - prof.a), prof.tf1, prof.tw, hw)
                 AddRect(n, b1 / 2 - prof.a - prof.tw, prof.tf1, prof.tw, hw)
                 AddRect(n, -b2 / 2, prof.h - tf2, b2, tf2)
-            Case 410, 411
-                ' a welded T under the plate: web sth by sttw, flange stb by sttf at its foot
+            Case 410
+                ' a welded T under the plate: web sth by sttw, flange stb by sttf at its foot,
+                ' reaching sta out past the web's left face
                 AddRect(n, -prof.sttw / 2, 0, prof.sttw, prof.sth - prof.sttf)
-                AddRect(n, -prof.stb / 2, prof.sth - prof.sttf, prof.stb, prof.sttf)
+                AddRect(n, -prof.sttw / 2 - prof.sta, prof.sth - prof.sttf, prof.stb, prof.sttf)
             Case Else
                 AddRect(n, -b1 / 2, 0, b1, prof.tf1)
                 AddRect(n, -prof.tw / 2, prof.tf1, prof.tw, hw)
@@ -325,9 +331,11 @@ Public MustInherit Class cDrawUtility
     ''' (left of the line left of the centre line, else right); "VR": down, text right. "HR"/"HL":
     ''' a short horizontal measure with arrows from outside, text right/left; "VD"/"VU": a short
     ''' vertical measure with arrows from outside, text below/above. "R1", "R2", "R4": a radius
-    ''' leader from (x, y) into quadrant 1, 2 or 4 (up-right, up-left, down-right).
+    ''' leader from (x, y) into quadrant 1, 2 or 4 (up-right, up-left, down-right). A number as text
+    ''' is written with at most one decimal.
     ''' </summary>
-    Public Sub DrawDim(x As Single, y As Single, len As Single, pos As String, text As String)
+    Public Sub DrawDim(x As Single, y As Single, len As Single, pos As String, value As Object)
+        Dim text As String = If(TypeOf value Is String, CStr(value), Format(value, "0.#"))
         Dim ts As SizeF = gr.MeasureString(text, Font)
         Dim thin As New Pen(Color.Black, 1)
         Select Case pos
@@ -350,9 +358,9 @@ Public MustInherit Class cDrawUtility
                 gr.DrawLine(DimPen(False), x - Ext10, y, x, y)
                 gr.DrawLine(DimPen(False), x + len + Ext10, y, x + len, y)
                 If pos = "HR" Then
-                    gr.DrawString(text, Font, GlobalWritePrint.Blackbrush, x + len + Ext10, y - ts.Height / 2)
+                    gr.DrawString(text, Font, GlobalWritePrint.Blackbrush, x + len + Ext10 + Gap02, y - ts.Height / 2)
                 Else
-                    gr.DrawString(text, Font, GlobalWritePrint.Blackbrush, x - Ext10 - ts.Width, y - ts.Height / 2)
+                    gr.DrawString(text, Font, GlobalWritePrint.Blackbrush, x - Ext10 - Gap02 - ts.Width, y - ts.Height / 2)
                 End If
             Case "VD", "VU"
                 gr.DrawLine(thin, x, y, x, y + len)
@@ -449,141 +457,95 @@ Public MustInherit Class cDrawUtility
     End Sub
 
     ''' <summary>
-    ''' The effective-section view: the section outline and rectangles dashed in red.
+    ''' The effective-section view: the section outline dashed in red, or the rectangles of a
+    ''' plate-built section that has no outline path.
     ''' </summary>
     Public Sub DrawProfEff()
         Dim p As New Pen(Color.Red, 2)
         p.DashStyle = DashStyle.Dash
-        If path.PointCount > 0 Then gr.DrawPath(p, path)
-        If path2.PointCount > 0 Then gr.DrawPath(p, path2)
-        If Rect IsNot Nothing AndAlso Rect.Length > 0 Then gr.DrawRectangles(p, Rect)
-    End Sub
-
-    ''' <summary>
-    ''' Symbol text; below a mirrored ("DL") symbol it is placed mirrored but drawn upright.
-    ''' </summary>
-    Private Sub DrawSymbolString(text As String, x As Single, y As Single)
-        If symbolBase Is Nothing Then
-            gr.DrawString(text, Font, GlobalWritePrint.Blackbrush, x, y)
-        Else
-            Dim m As Matrix = gr.Transform
-            gr.Transform = symbolBase
-            gr.DrawString(text, Font, GlobalWritePrint.Blackbrush, x, 2 * symbolY - y - FontHeight)
-            gr.Transform = m
+        If path.PointCount > 0 Then
+            gr.DrawPath(p, path)
+            If path2.PointCount > 0 Then gr.DrawPath(p, path2)
+        ElseIf Rect IsNot Nothing AndAlso Rect.Length > 0 Then
+            gr.DrawRectangles(p, Rect)
         End If
     End Sub
 
     ''' <summary>
     ''' Draws a weld symbol as a baseline 5 sz long through (X, Y), with a leader at one end and a
     ''' tail fork at the other, chosen by pos. The type glyph sits at X, and its size text is
-    ''' measured so it ends at X. "DL" is the "UL" figure mirrored about the baseline, for a weld
-    ''' below its leader; "URL" is "UR" with a second leader from the left end.
+    ''' measured so it ends at X. "UR" sends the leader down-left from the left end and puts the
+    ''' fork on the right; "UL" mirrors this. "DL" is the "UL" figure mirrored about the baseline,
+    ''' for a weld below its leader; "URL" is "UR" with a second leader, up-left from the left end.
+    ''' A double weld (Fillet, HV) draws its glyph on both sides of the baseline; VHV draws the
+    ''' fillet on the glyph's side and the partial penetration on the other.
     ''' </summary>
     Sub DrawWeldSymbol(weld As GlobalWeld.sWeld, X As Single, Y As Single, pos As String)
-        Dim rsize As SizeF
-        Dim dx, dy, sz, dtext As Single
-        Dim textnow As String
-        Dim sfBlack As New StringFormat
-        sfBlack.Alignment = StringAlignment.Center
-        sfBlack.LineAlignment = StringAlignment.Center
+        Dim sz As Single = Gap10
+        ' 1: the single glyph above the baseline, -1: below it
+        Dim sy As Single = If(pos = "DL", -1, 1)
 
-        sz = Gap10
-
-        If pos = "DL" Then
-            symbolBase = gr.Transform
-            symbolY = Y
-            gr.TranslateTransform(0, 2 * Y)
-            gr.ScaleTransform(1, -1)
-            pos = "UL"
-        End If
-
-        If pos = "UL" Then 'Weld root in first digit
-        Else 'Weld root in second digit
-        End If
-        dx = X
-        dy = Y
-        gr.DrawLine(BlackPen0, dx - 3 * sz, dy, dx + 2 * sz, dy)  'base line
+        gr.DrawLine(BlackPen0, X - 3 * sz, Y, X + 2 * sz, Y)  'base line
         Select Case pos
-            ' "UR" sends the leader down-left from the left end and puts the fork on the right.
-            ' "UL" mirrors this.
             Case "UR", "URL"
-                gr.DrawLine(BlackPen0, dx - 3 * sz, dy, dx - 5 * sz, dy + 2 * sz)
-                gr.DrawLine(BlackPen0, dx + 2 * sz, dy, dx + 3 * sz, dy - sz)
-                gr.DrawLine(BlackPen0, dx + 2 * sz, dy, dx + 3 * sz, dy + sz)
-            Case "UL"
-                gr.DrawLine(BlackPen0, dx + 2 * sz, dy, dx + 4 * sz, dy + 2 * sz)
-                gr.DrawLine(BlackPen0, dx - 3 * sz, dy, dx - 4 * sz, dy - sz)
-                gr.DrawLine(BlackPen0, dx - 3 * sz, dy, dx - 4 * sz, dy + sz)
+                gr.DrawLine(BlackPen0, X - 3 * sz, Y, X - 5 * sz, Y + 2 * sz)
+                gr.DrawLine(BlackPen0, X + 2 * sz, Y, X + 3 * sz, Y - sz)
+                gr.DrawLine(BlackPen0, X + 2 * sz, Y, X + 3 * sz, Y + sz)
+            Case "UL", "DL"
+                gr.DrawLine(BlackPen0, X + 2 * sz, Y, X + 4 * sz, Y + sy * 2 * sz)
+                gr.DrawLine(BlackPen0, X - 3 * sz, Y, X - 4 * sz, Y - sz)
+                gr.DrawLine(BlackPen0, X - 3 * sz, Y, X - 4 * sz, Y + sz)
         End Select
-        If pos = "URL" Then gr.DrawLine(BlackPen0, dx - 3 * sz, dy, dx - 5 * sz, dy - 2 * sz)
+        If pos = "URL" Then gr.DrawLine(BlackPen0, X - 3 * sz, Y, X - 5 * sz, Y - 2 * sz)
+
         Select Case weld.type
-            ' A fillet draws its triangle both above and below the baseline, with text on both
-            ' sides; V draws only the upper half.
-            Case GlobalSetupSteelWeld.sWtype.Fillet 'fillet double 
-                gr.DrawLine(BlackPen0, dx, dy + sz, dx, dy - sz)    ' height , upset
-                gr.DrawLine(BlackPen0, dx + sz, dy, dx, dy - sz)
-                gr.DrawLine(BlackPen0, dx + sz, dy, dx, dy + sz)
-                textnow = "a" + Format(weld.aFW, ".#")
-                rsize = TextRenderer.MeasureText(textnow, Font)
-                dtext = rsize.Width
-                DrawSymbolString(textnow, dx - dtext, dy - Ext10)
-                DrawSymbolString(textnow, dx - dtext, dy)
-
-            Case GlobalSetupSteelWeld.sWtype.V 'Fillet
-                gr.DrawLine(BlackPen0, dx, dy, dx, dy - sz)    ' height , upset
-                gr.DrawLine(BlackPen0, dx + sz, dy, dx, dy - sz)
-                textnow = "a" + Format(weld.aFW, ".#")
-                rsize = TextRenderer.MeasureText(textnow, Font)
-                dtext = rsize.Width
-                DrawSymbolString(textnow, dx - dtext, dy - Ext10)
-
-            Case GlobalSetupSteelWeld.sWtype.HV ' PP double
-                gr.DrawLine(BlackPen0, dx, dy + sz, dx, dy - sz)    ' height , upset
-                gr.DrawLine(BlackPen0, dx, dy - 0.4F * sz, dx + 0.6F * sz, dy - sz)
-                gr.DrawLine(BlackPen0, dx, dy + 0.4F * sz, dx + 0.6F * sz, dy + sz)
-                textnow = "s" + Format(weld.s, ".#")
-                rsize = TextRenderer.MeasureText(textnow, Font)
-                dtext = rsize.Width
-                DrawSymbolString(textnow, dx - dtext, dy - Ext10)
-                DrawSymbolString(textnow, dx - dtext, dy)
-
-                ' When z is non-zero, extra triangles with z text are drawn Gap13 above and below
-                ' the baseline.
-                If Not weld.z = 0 Then
-                    gr.DrawLine(BlackPen0, dx, dy - Gap13, dx, dy - Gap13 - sz)    ' height , upset
-                    gr.DrawLine(BlackPen0, dx, dy - Gap13 - sz, dx + sz, dy - Gap13)
-                    gr.DrawLine(BlackPen0, dx, dy - Gap13, dx + sz, dy - Gap13)
-                    gr.DrawLine(BlackPen0, dx, dy + Gap13, dx, dy + Gap13 + sz)    ' height , upset
-                    gr.DrawLine(BlackPen0, dx, dy + Gap13 + sz, dx + sz, dy + Gap13)
-                    gr.DrawLine(BlackPen0, dx, dy + Gap13, dx + sz, dy + Gap13)
-                    textnow = "z" + Format(weld.z, "#0.0")
-                    rsize = TextRenderer.MeasureText(textnow, Font)
-                    dtext = rsize.Width
-                    DrawSymbolString(textnow, dx - dtext, dy - Gap13 - Gap10)
-                    DrawSymbolString(textnow, dx - dtext, dy + Gap13)
-                End If
-            Case GlobalSetupSteelWeld.sWtype.PP 'weld PP
-                gr.DrawLine(BlackPen0, dx, dy, dx, dy - sz)    ' height , upset
-                gr.DrawLine(BlackPen0, dx, dy - 0.4F * sz, dx + 0.6F * sz, dy - sz)
-                textnow = "s" + Format(weld.s, "#0.0")
-                rsize = TextRenderer.MeasureText(textnow, Font)
-                dtext = rsize.Width
-                DrawSymbolString(textnow, dx - dtext, dy - Ext10)
-                If Not weld.z = 0 Then
-                    gr.DrawLine(BlackPen0, dx, dy - Gap13, dx, dy - Gap13 - sz)    ' height , upset
-                    gr.DrawLine(BlackPen0, dx, dy - Gap13 - sz, dx + sz, dy - Gap13)
-                    gr.DrawLine(BlackPen0, dx, dy - Gap13, dx + sz, dy - Gap13)
-                    textnow = "z" + Format(weld.z, "#0.0")
-                    rsize = TextRenderer.MeasureText(textnow, Font)
-                    dtext = rsize.Width
-                    DrawSymbolString(textnow, dx - dtext, dy - Gap13 - Gap10)
-                End If
-
+            Case GlobalSetupSteelWeld.sWtype.Fillet
+                DrawWeldGlyph(weld, True, X, Y, 1)
+                DrawWeldGlyph(weld, True, X, Y, -1)
+            Case GlobalSetupSteelWeld.sWtype.V
+                DrawWeldGlyph(weld, True, X, Y, sy)
+            Case GlobalSetupSteelWeld.sWtype.HV
+                DrawWeldGlyph(weld, False, X, Y, 1)
+                DrawWeldGlyph(weld, False, X, Y, -1)
+            Case GlobalSetupSteelWeld.sWtype.PP
+                DrawWeldGlyph(weld, False, X, Y, sy)
+            Case GlobalSetupSteelWeld.sWtype.VHV
+                DrawWeldGlyph(weld, True, X, Y, sy)
+                DrawWeldGlyph(weld, False, X, Y, -sy)
         End Select
-        If symbolBase IsNot Nothing Then
-            gr.Transform = symbolBase
-            symbolBase = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' One side (sy = 1 above the baseline, -1 below) of a weld glyph at X: a fillet triangle
+    ''' with "a", or a partial penetration bevel with "s" and, when z is not zero, a triangle with
+    ''' "z" Gap13 further out. Each text ends at X, level with its glyph.
+    ''' </summary>
+    Private Sub DrawWeldGlyph(weld As GlobalWeld.sWeld, fillet As Boolean, X As Single, Y As Single, sy As Single)
+        Dim sz As Single = Gap10
+        gr.DrawLine(BlackPen0, X, Y, X, Y - sy * sz)
+        If fillet Then
+            gr.DrawLine(BlackPen0, X + sz, Y, X, Y - sy * sz)
+            DrawGlyphText("a" + Format(weld.aFW, "0.#"), X, Y, sy, Ext10)
+        Else
+            gr.DrawLine(BlackPen0, X, Y - sy * 0.4F * sz, X + 0.6F * sz, Y - sy * sz)
+            DrawGlyphText("s" + Format(weld.s, "0.#"), X, Y, sy, Ext10)
+            If Not weld.z = 0 Then
+                Dim y1 As Single = Y - sy * Gap13
+                gr.DrawLine(BlackPen0, X, y1, X, y1 - sy * sz)
+                gr.DrawLine(BlackPen0, X, y1 - sy * sz, X + sz, y1)
+                gr.DrawLine(BlackPen0, X, y1, X + sz, y1)
+                DrawGlyphText("z" + Format(weld.z, "0.#"), X, Y, sy, Gap13 + Gap10)
+            End If
         End If
+    End Sub
+
+    ''' <summary>
+    ''' A glyph's text, ending at X: above the baseline its top is off + Gap03 above Y, below it its top
+    ''' is off - Gap10 below Y, so the two texts of a double weld do not meet.
+    ''' </summary>
+    Private Sub DrawGlyphText(text As String, X As Single, Y As Single, sy As Single, off As Single)
+        Dim w As Single = TextRenderer.MeasureText(text, Font).Width
+        gr.DrawString(text, Font, Blackbrush, X - w, If(sy > 0, Y - off - Gap03, Y + off - Gap10))
     End Sub
 
 End Class
