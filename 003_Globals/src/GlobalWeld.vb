@@ -176,6 +176,7 @@ Public Module GlobalWeld
         CalcWeldDetail(weldD1)
         CalcWeldDetail(weldD2)
         CalcWeldDetail(weldDF)
+        CalcWeldJoint()
     End Sub
 
     ''' <summary>

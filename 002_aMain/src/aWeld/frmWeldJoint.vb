@@ -1,6 +1,96 @@
+Imports Globals
+Imports Globals.GlobalMain.Main
+
 Namespace aWeld
 
+    ''' <summary>
+    ''' Input of the weld joint (504): the section from ProfListSteel, the loads, the flange and web
+    ''' welds with their faces, cope holes, end welds and the method.
+    ''' </summary>
     Public Class frmWeldJoint
+
+        ''' <summary>
+        ''' Shows the current values; stale results (ResultsOK False, e.g. after an editor's OK) are
+        ''' calculated anew with the section of ProfListSteel that bears ProfWeld's name (or id).
+        ''' </summary>
+        Private Sub frmWeldJoint_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+            Dim i As Integer = ProfListSteel.FindIndex(Function(p) p.Name = ProfWeld.Name)
+            If i < 0 Then i = Math.Max(0, ProfListSteel.FindIndex(Function(p) p.Id = ProfWeld.Id))
+            For Each p As sProf In ProfListSteel
+                cboSection.Items.Add(p.Name)
+            Next
+            cboSection.SelectedIndex = i
+            If Not ResultsOK Then
+                ProfWeld = ProfListSteel(i)
+                CalcWeldJoint()
+                ResultsOK = True
+            End If
+            txtN.Text = WeldJoint.N
+            txtMy.Text = WeldJoint.My
+            txtMz.Text = WeldJoint.Mz
+            txtVz.Text = WeldJoint.Vz
+            txtVy.Text = WeldJoint.Vy
+            txta1.Text = weldJ1.aFW
+            txta2.Text = weldJ2.aFW
+            cboSide1.SelectedIndex = If(weldJ1.type = sWtype.Fillet, 1, 0)
+            cboSide2.SelectedIndex = If(weldJ2.type = sWtype.Fillet, 1, 0)
+            chkCopehole.Checked = WeldJoint.respCopehole
+            txtCopehole.Text = WeldJoint.Copehole
+            chkEndweld.Checked = WeldJoint.respEndweld
+            chkSimplified.Checked = WeldJoint.respSimplified
+        End Sub
+
+        ''' <summary>
+        ''' Mz and Vy only for the sections whose joint takes them.
+        ''' </summary>
+        Private Sub cboSection_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cboSection.SelectedIndexChanged
+            Dim takes As Boolean = JointTakesMz(ProfListSteel(cboSection.SelectedIndex).Id)
+            txtMz.Enabled = takes
+            txtVy.Enabled = takes
+        End Sub
+
+        ''' <summary>
+        ''' A field that is not a number is named in a message and nothing changes; otherwise the
+        ''' input becomes the joint, it is calculated and the main window redrawn.
+        ''' </summary>
+        Private Sub btnCalculate_Click(sender As Object, e As EventArgs) Handles btnCalculate.Click
+            For Each t As TextBox In {txtN, txtMy, txtMz, txtVz, txtVy, txta1, txta2, txtCopehole}
+                If Not IsNumeric(t.Text) Then
+                    Dim l As Control = Controls("lbl" & t.Name.Substring(3))
+                    MsgBox(If(l Is Nothing, chkCopehole.Text, l.Text) & " is not a number.", MsgBoxStyle.Exclamation)
+                    Return
+                End If
+            Next
+            ProfWeld = ProfListSteel(cboSection.SelectedIndex)
+            WeldJoint.N = txtN.Text
+            WeldJoint.My = txtMy.Text
+            WeldJoint.Mz = txtMz.Text
+            WeldJoint.Vz = txtVz.Text
+            WeldJoint.Vy = txtVy.Text
+            weldJ1.aFW = txta1.Text
+            weldJ2.aFW = txta2.Text
+            weldJ1.type = If(cboSide1.SelectedIndex = 1, sWtype.Fillet, sWtype.V)
+            weldJ2.type = If(cboSide2.SelectedIndex = 1, sWtype.Fillet, sWtype.V)
+            WeldJoint.respCopehole = chkCopehole.Checked
+            WeldJoint.Copehole = txtCopehole.Text
+            WeldJoint.respEndweld = chkEndweld.Checked
+            WeldJoint.respSimplified = chkSimplified.Checked
+            CalcWeldJoint()
+            ResultsOK = True
+            InvalidateAll(Me.TopLevelControl)
+            Me.TopLevelControl.Refresh()
+        End Sub
+
+        ''' <summary>
+        ''' Mono's Refresh invalidates only the direct children of the main window, while the
+        ''' picture and the table are docked deeper: each control is invalidated here.
+        ''' </summary>
+        Private Sub InvalidateAll(c As Control)
+            c.Invalidate()
+            For Each ch As Control In c.Controls
+                InvalidateAll(ch)
+            Next
+        End Sub
 
     End Class
 

@@ -28,6 +28,8 @@ Namespace aWeld
             '
             Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
             Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+            Me.AutoScroll = True
+            Me.AutoScrollMinSize = New System.Drawing.Size(0, 520)
             Me.ClientSize = New System.Drawing.Size(400, 300)
             Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
             Me.Name = "frmWeldJointTable"
