@@ -381,7 +381,7 @@ Public Class frmWinCap
 
                 ' activate clipboard content
                 Clipboard.Clear()
-                Clipboard.SetImage(bm)
+                Clipboard.SetImage(New Bitmap(bm)) ' a copy: Mono's clipboard keeps the object, and bm is disposed below
 
                 ' clean up
                 gBm.Dispose()
