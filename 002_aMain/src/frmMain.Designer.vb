@@ -57,6 +57,7 @@ Partial Class frmMain
         Me.PrintWeldMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.PrintWeldPreview = New System.Windows.Forms.ToolStripMenuItem()
         Me.PrintWeld = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuItem4 = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.TheoryManualToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.UpdateInfoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -375,7 +376,7 @@ Partial Class frmMain
         'PrintWeldMenuItem
         '
         Me.PrintWeldMenuItem.BackColor = System.Drawing.SystemColors.Control
-        Me.PrintWeldMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PrintWeldPreview, Me.PrintWeld})
+        Me.PrintWeldMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PrintWeldPreview, Me.PrintWeld, Me.ToolStripMenuItem4})
         Me.PrintWeldMenuItem.Name = "PrintWeldMenuItem"
         Me.PrintWeldMenuItem.Size = New System.Drawing.Size(76, 29)
         Me.PrintWeldMenuItem.Text = "PrintWeld"
@@ -393,6 +394,13 @@ Partial Class frmMain
         Me.PrintWeld.Name = "PrintWeld"
         Me.PrintWeld.Size = New System.Drawing.Size(149, 26)
         Me.PrintWeld.Text = "Print"
+        '
+        'ToolStripMenuItem4
+        '
+        Me.ToolStripMenuItem4.Image = My.Resources.Resources.ScreenClip_16
+        Me.ToolStripMenuItem4.Name = "ToolStripMenuItem4"
+        Me.ToolStripMenuItem4.Size = New System.Drawing.Size(149, 26)
+        Me.ToolStripMenuItem4.Text = "Screen capture"
         '
         'HelpMenuItem
         '
@@ -519,6 +527,7 @@ Partial Class frmMain
     Friend WithEvents PicTable2 As PictureBox
     Friend WithEvents PrintWeldPreview As ToolStripMenuItem
     Friend WithEvents PrintWeld As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As ToolStripMenuItem
     Friend WithEvents PrintDocument1 As Printing.PrintDocument
     Friend WithEvents PrintDialog1 As PrintDialog
     Friend WithEvents PageSetupDialog1 As PageSetupDialog

@@ -356,7 +356,7 @@ Public Class frmMain
     End Sub
 
 
-    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem4.Click
         Dim winCap As New frmWinCap
 
         winCap.LoadAndShow(Me, False)
@@ -965,8 +965,10 @@ ErrH:
         printButton.DisplayStyle = ToolStripItemDisplayStyle.Image
 
         AddHandler printButton.Click, AddressOf printPreview_Click
+        If TypeOf Me.PrintPreviewDialog1.Controls(1) Is ToolStrip Then ' under Mono Controls(1) is the preview itself
         DirectCast(Me.PrintPreviewDialog1.Controls(1), ToolStrip).Items.RemoveAt(0)
         DirectCast(Me.PrintPreviewDialog1.Controls(1), ToolStrip).Items.Insert(0, printButton)
+        End If
 
         ' PrintDocument1 renders through PrintDocument1_PrintPage, both for the preview pages and
         ' for real printing.
@@ -1048,8 +1050,10 @@ ErrH:
         printButton.DisplayStyle = ToolStripItemDisplayStyle.Image
 
         AddHandler printButton.Click, AddressOf printPreview_Click
+        If TypeOf Me.PrintPreviewDialog1.Controls(1) Is ToolStrip Then ' under Mono Controls(1) is the preview itself
         DirectCast(Me.PrintPreviewDialog1.Controls(1), ToolStrip).Items.RemoveAt(0)
         DirectCast(Me.PrintPreviewDialog1.Controls(1), ToolStrip).Items.Insert(0, printButton)
+        End If
 
         PrintPreviewDialog1.Document = PrintDocument1
         PrintPreviewDialog1.StartPosition = FormStartPosition.CenterScreen
