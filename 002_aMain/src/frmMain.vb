@@ -503,7 +503,7 @@ ErrH:
         ' opens the file with the program associated with its type.
         path = ProgramDatafolder & TheoryManual
 
-        System.Diagnostics.Process.Start(path)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then System.Diagnostics.Process.Start("xdg-open", """" & path & """") Else System.Diagnostics.Process.Start(path) ' Mono's shell execute does not reach xdg-open
 
     End Sub
 
@@ -517,7 +517,7 @@ ErrH:
         ' Same as the theory manual command, for the UpdateInfo file.
         path = ProgramDatafolder & UpdateInfo
 
-        System.Diagnostics.Process.Start(path)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then System.Diagnostics.Process.Start("xdg-open", """" & path & """") Else System.Diagnostics.Process.Start(path) ' Mono's shell execute does not reach xdg-open
 
 
     End Sub
