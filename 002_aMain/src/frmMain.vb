@@ -356,7 +356,7 @@ Public Class frmMain
     End Sub
 
 
-    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem4.Click
         Dim winCap As New frmWinCap
 
         winCap.LoadAndShow(Me, False)
@@ -503,7 +503,7 @@ ErrH:
         ' opens the file with the program associated with its type.
         path = ProgramDatafolder & TheoryManual
 
-        System.Diagnostics.Process.Start(path)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then System.Diagnostics.Process.Start("xdg-open", """" & path & """") Else System.Diagnostics.Process.Start(path) ' Mono's shell execute does not reach xdg-open
 
     End Sub
 
@@ -517,7 +517,7 @@ ErrH:
         ' Same as the theory manual command, for the UpdateInfo file.
         path = ProgramDatafolder & UpdateInfo
 
-        System.Diagnostics.Process.Start(path)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then System.Diagnostics.Process.Start("xdg-open", """" & path & """") Else System.Diagnostics.Process.Start(path) ' Mono's shell execute does not reach xdg-open
 
 
     End Sub
@@ -965,8 +965,10 @@ ErrH:
         printButton.DisplayStyle = ToolStripItemDisplayStyle.Image
 
         AddHandler printButton.Click, AddressOf printPreview_Click
+        If TypeOf Me.PrintPreviewDialog1.Controls(1) Is ToolStrip Then ' under Mono Controls(1) is the preview itself
         DirectCast(Me.PrintPreviewDialog1.Controls(1), ToolStrip).Items.RemoveAt(0)
         DirectCast(Me.PrintPreviewDialog1.Controls(1), ToolStrip).Items.Insert(0, printButton)
+        End If
 
         ' PrintDocument1 renders through PrintDocument1_PrintPage, both for the preview pages and
         ' for real printing.
@@ -1048,8 +1050,10 @@ ErrH:
         printButton.DisplayStyle = ToolStripItemDisplayStyle.Image
 
         AddHandler printButton.Click, AddressOf printPreview_Click
+        If TypeOf Me.PrintPreviewDialog1.Controls(1) Is ToolStrip Then ' under Mono Controls(1) is the preview itself
         DirectCast(Me.PrintPreviewDialog1.Controls(1), ToolStrip).Items.RemoveAt(0)
         DirectCast(Me.PrintPreviewDialog1.Controls(1), ToolStrip).Items.Insert(0, printButton)
+        End If
 
         PrintPreviewDialog1.Document = PrintDocument1
         PrintPreviewDialog1.StartPosition = FormStartPosition.CenterScreen
