@@ -75,6 +75,16 @@ Public Class FileTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Lets the X server map and paint the windows shown so far.
+    ''' </summary>
+    Private Shared Sub Settle()
+        For i As Integer = 1 To 10
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Next
+    End Sub
+
     Private Class Cap
         Inherits Helpers.frmWinCap
         Public Sub Drag(a As Point, b As Point)
@@ -98,13 +108,16 @@ Public Class FileTests
     <Fact>
     Public Sub CaptureCopiesTheDraggedRectangleToTheClipboard()
         Dim host As New Form With {.BackColor = Color.Red, .StartPosition = FormStartPosition.Manual,
-                                   .Bounds = New Rectangle(100, 100, 400, 300)}
+                                   .Bounds = New Rectangle(100, 100, 400, 300), .TopMost = True}
         host.Show()
-        Application.DoEvents()
+        host.BringToFront()
+        Settle()
         Dim cap As New Cap
         cap.LoadAndShow(host, False)
-        Application.DoEvents()
-        Dim a As Point = cap.PointToClient(New Point(200, 200))
+        ' Xvfb has no window manager to maximize the overlay over the screen.
+        cap.Bounds = Screen.PrimaryScreen.Bounds
+        Settle()
+        Dim a As New Point(200, 200)
         cap.Drag(a, a + New Size(120, 60))
         Dim img As Bitmap = ClipboardImage()
         host.Close()
