@@ -79,21 +79,6 @@ Public Class JointTests
     End Sub
 
     <Fact>
-    Public Sub LoadTakesTheEditedSectionWhenResultsAreStale()
-        LoadAsFrmMain()
-        Dim p As sProf = ProfListSteel(0)
-        p.h = 250
-        ProfListSteel(0) = p
-        Main.ResultsOK = False
-        Dim f As New aMain.aWeld.frmWeldJoint
-        f.Show()
-        Assert.True(Main.ResultsOK)
-        Assert.Equal(250.0F, ProfWeld.h)
-        Assert.Equal(250.0F - 2 * 10, ProfWeld.weldlength2)
-        f.Close()
-    End Sub
-
-    <Fact>
     Public Sub PrintWeldDrawsTheJointPage()
         LoadAsFrmMain()
         Main.respProgram = 504

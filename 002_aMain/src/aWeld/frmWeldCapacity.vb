@@ -10,12 +10,11 @@ Namespace aWeld
     Public Class frmWeldCapacity
 
         Private Sub frmWeldCapacity_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-            ' After an editor's OK frmMain clears ResultsOK and rebuilds the module's forms.
-            If Not ResultsOK Then
-                CalcWeldCapacity(weldC1)
-                CalcWeldCapacity(weldC2)
-                ResultsOK = True
-            End If
+            ' Calculated on the current setting and material, which an editor may have changed
+            ' (frmMain then clears ResultsOK and rebuilds the module's forms).
+            CalcWeldCapacity(weldC1)
+            CalcWeldCapacity(weldC2)
+            ResultsOK = True
             ShowWeld(weldC1, cboTypeA, txtAA, txtSA, txtZA, txtLA)
             ShowWeld(weldC2, cboTypeB, txtAB, txtSB, txtZB, txtLB)
             chkB.Checked = Not weldC2.respInactive

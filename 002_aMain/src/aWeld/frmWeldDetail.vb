@@ -10,12 +10,11 @@ Namespace aWeld
     Public Class frmWeldDetail
 
         Private Sub frmWeldDetail_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-            ' After an editor's OK frmMain clears ResultsOK and rebuilds the module's forms.
-            If Not ResultsOK Then
-                CalcWeldDetail(weldD1)
-                CalcWeldDetail(weldD2)
-                ResultsOK = True
-            End If
+            ' Calculated on the current setting and material, which an editor may have changed
+            ' (frmMain then clears ResultsOK and rebuilds the module's forms).
+            CalcWeldDetail(weldD1)
+            CalcWeldDetail(weldD2)
+            ResultsOK = True
             ShowWeld(weldD1, cboTypeA, txtTA, txtAA, txtSA, txtZA, txtSigA, txtTauA)
             ShowWeld(weldD2, cboTypeB, txtTB, txtAB, txtSB, txtZB, txtSigB, txtTauB)
             chkB.Checked = Not weldD2.respInactive

@@ -15,10 +15,10 @@ Namespace aWeld
             txts.Text = weldDF.s
             txtz.Text = weldDF.z
             txtSig.Text = weldDF.Sig
-            If Not ResultsOK Then
-                CalcWeldFatigue()
-                ResultsOK = True
-            End If
+            ' Calculated on the current setting and material, which an editor may have changed
+            ' (frmMain then clears ResultsOK and rebuilds the module's forms).
+            CalcWeldFatigue()
+            ResultsOK = True
         End Sub
 
         Private Sub btnCalculate_Click(sender As Object, e As EventArgs) Handles btnCalculate.Click
@@ -34,11 +34,8 @@ Namespace aWeld
             weldDF.z = CSng(txtz.Text)
             weldDF.Sig = CSng(txtSig.Text)
             CalcWeldFatigue()
-            ' The main window and its docked forms: under Mono Me.TopLevelControl.Refresh() repaints
-            ' only the main window's direct children, not the picture and table docked deeper.
-            For Each frm As Form In Application.OpenForms
-                frm.Refresh()
-            Next
+            Me.TopLevelControl.Refresh()
+            frmWeldTable.InvalidateAll(Me.TopLevelControl)
         End Sub
 
         ''' <summary>

@@ -9,10 +9,6 @@ Namespace aWeld
     ''' </summary>
     Public Class frmWeldJoint
 
-        ''' <summary>
-        ''' Shows the current values; stale results (ResultsOK False, e.g. after an editor's OK) are
-        ''' calculated anew with the section of ProfListSteel that bears ProfWeld's name (or id).
-        ''' </summary>
         Private Sub frmWeldJoint_Load(sender As Object, e As EventArgs) Handles MyBase.Load
             Dim i As Integer = ProfListSteel.FindIndex(Function(p) p.Name = ProfWeld.Name)
             If i < 0 Then i = Math.Max(0, ProfListSteel.FindIndex(Function(p) p.Id = ProfWeld.Id))
@@ -20,11 +16,10 @@ Namespace aWeld
                 cboSection.Items.Add(p.Name)
             Next
             cboSection.SelectedIndex = i
-            If Not ResultsOK Then
-                ProfWeld = ProfListSteel(i)
-                CalcWeldJoint()
-                ResultsOK = True
-            End If
+            ' Calculated on the current setting and material, which an editor may have changed
+            ' (frmMain then clears ResultsOK and rebuilds the module's forms).
+            CalcWeldJoint()
+            ResultsOK = True
             txtN.Text = WeldJoint.N
             txtMy.Text = WeldJoint.My
             txtMz.Text = WeldJoint.Mz
@@ -76,20 +71,8 @@ Namespace aWeld
             WeldJoint.respEndweld = chkEndweld.Checked
             WeldJoint.respSimplified = chkSimplified.Checked
             CalcWeldJoint()
-            ResultsOK = True
-            InvalidateAll(Me.TopLevelControl)
             Me.TopLevelControl.Refresh()
-        End Sub
-
-        ''' <summary>
-        ''' Mono's Refresh invalidates only the direct children of the main window, while the
-        ''' picture and the table are docked deeper: each control is invalidated here.
-        ''' </summary>
-        Private Sub InvalidateAll(c As Control)
-            c.Invalidate()
-            For Each ch As Control In c.Controls
-                InvalidateAll(ch)
-            Next
+            frmWeldTable.InvalidateAll(Me.TopLevelControl)
         End Sub
 
     End Class
