@@ -602,6 +602,7 @@ ErrH:
 
     Private Sub NewToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NewToolStripMenuItem.Click
         StartWeld()
+        UpdateGui(respProgram)
     End Sub
 
     Private Sub MnuLoadComb_RightToLeftChanged(sender As Object, e As EventArgs)
