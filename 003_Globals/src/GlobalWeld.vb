@@ -133,13 +133,20 @@ Public Module GlobalWeld
         w.id = id
         w.number = number
         w.type = type
+        SetWeldSteel(w)
+        w.betalongweld = 1
+        Return w
+    End Function
+
+    ''' <summary>
+    ''' Gives one weld the current steel.
+    ''' </summary>
+    Public Sub SetWeldSteel(ByRef w As sWeld)
         w.Mat = MatSteel
         w.MatName = MatSteel.MatData.Name
         w.fuk = MatSteel.MatData.fuk
         w.betaweld = MatSteel.MatData.betaw
-        w.betalongweld = 1
-        Return w
-    End Function
+    End Sub
 
     ''' <summary>
     ''' File > New: the default welds and loads in the current steel, each module calculated once.

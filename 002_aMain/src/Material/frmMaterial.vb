@@ -33,13 +33,6 @@ Namespace Material
             DialogResult = DialogResult.OK
         End Sub
 
-        Private Sub SetWeldSteel(ByRef w As sWeld)
-            w.Mat = MatSteel
-            w.MatName = MatSteel.MatData.Name
-            w.fuk = MatSteel.MatData.fuk
-            w.betaweld = MatSteel.MatData.betaw
-        End Sub
-
     End Class
 
 End Namespace

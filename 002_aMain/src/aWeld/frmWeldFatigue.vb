@@ -22,17 +22,13 @@ Namespace aWeld
         End Sub
 
         Private Sub btnCalculate_Click(sender As Object, e As EventArgs) Handles btnCalculate.Click
-            For Each txt As TextBox In {txtt, txts, txtz, txtSig}
-                If Not IsNumeric(txt.Text) Then
-                    MsgBox(txt.Tag & " is not a number.", MsgBoxStyle.Exclamation, "Weld-Fatigue")
-                    Exit Sub
-                End If
-            Next
+            Dim v() As Single = frmWeldDetail.ReadNumbers(txtt, txts, txtz, txtSig)
+            If v Is Nothing Then Exit Sub
             weldDF.type = If(cboType.SelectedIndex = 1, sWtype.PP, sWtype.HV)
-            weldDF.t = CSng(txtt.Text)
-            weldDF.s = CSng(txts.Text)
-            weldDF.z = CSng(txtz.Text)
-            weldDF.Sig = CSng(txtSig.Text)
+            weldDF.t = v(0)
+            weldDF.s = v(1)
+            weldDF.z = v(2)
+            weldDF.Sig = v(3)
             CalcWeldFatigue()
             Me.TopLevelControl.Refresh()
             frmWeldTable.InvalidateAll(Me.TopLevelControl)
