@@ -460,9 +460,19 @@ ErrH:
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(sender As Object, e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
 
+        ' Mono's printer graphics places text in 1/72 inch but lines in the page unit of 1/100 inch:
+        ' there the page is drawn on a bitmap, as the preview draws it, and the bitmap is printed.
+        Dim printer As PrintPageEventArgs = e
+        Dim page As Bitmap = Nothing
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso e.Graphics.DpiX > 96 Then
+            page = New Bitmap(e.PageBounds.Width, e.PageBounds.Height)
+            e = New PrintPageEventArgs(Graphics.FromImage(page), e.MarginBounds, e.PageBounds, e.PageSettings)
+        End If
+
         Dim cPrintWeldClass As New cPrintWeld(e)
 
         cPrintWeldClass.PrintWeld()
+        If page IsNot Nothing Then printer.Graphics.DrawImage(page, printer.PageBounds)
 
         ' Always a single page: printing and preview stop after this one call.
         e.HasMorePages = False
