@@ -75,6 +75,7 @@ Namespace aWeld
             '
             Me.txtN.Location = New System.Drawing.Point(110, 40)
             Me.txtN.Name = "txtN"
+            Me.txtN.Tag = "N [kN]"
             Me.txtN.Size = New System.Drawing.Size(60, 20)
             Me.txtN.TabIndex = 3
             '
@@ -90,6 +91,7 @@ Namespace aWeld
             '
             Me.txtMy.Location = New System.Drawing.Point(110, 66)
             Me.txtMy.Name = "txtMy"
+            Me.txtMy.Tag = "My [kNm]"
             Me.txtMy.Size = New System.Drawing.Size(60, 20)
             Me.txtMy.TabIndex = 5
             '
@@ -105,6 +107,7 @@ Namespace aWeld
             '
             Me.txtMz.Location = New System.Drawing.Point(250, 66)
             Me.txtMz.Name = "txtMz"
+            Me.txtMz.Tag = "Mz [kNm]"
             Me.txtMz.Size = New System.Drawing.Size(60, 20)
             Me.txtMz.TabIndex = 7
             '
@@ -120,6 +123,7 @@ Namespace aWeld
             '
             Me.txtVz.Location = New System.Drawing.Point(110, 92)
             Me.txtVz.Name = "txtVz"
+            Me.txtVz.Tag = "Vz [kN]"
             Me.txtVz.Size = New System.Drawing.Size(60, 20)
             Me.txtVz.TabIndex = 9
             '
@@ -135,6 +139,7 @@ Namespace aWeld
             '
             Me.txtVy.Location = New System.Drawing.Point(250, 92)
             Me.txtVy.Name = "txtVy"
+            Me.txtVy.Tag = "Vy [kN]"
             Me.txtVy.Size = New System.Drawing.Size(60, 20)
             Me.txtVy.TabIndex = 11
             '
@@ -150,6 +155,7 @@ Namespace aWeld
             '
             Me.txta1.Location = New System.Drawing.Point(110, 126)
             Me.txta1.Name = "txta1"
+            Me.txta1.Tag = "a1 flange [mm]"
             Me.txta1.Size = New System.Drawing.Size(60, 20)
             Me.txta1.TabIndex = 13
             '
@@ -174,6 +180,7 @@ Namespace aWeld
             '
             Me.txta2.Location = New System.Drawing.Point(110, 152)
             Me.txta2.Name = "txta2"
+            Me.txta2.Tag = "a2 web [mm]"
             Me.txta2.Size = New System.Drawing.Size(60, 20)
             Me.txta2.TabIndex = 16
             '
@@ -198,6 +205,7 @@ Namespace aWeld
             '
             Me.txtCopehole.Location = New System.Drawing.Point(180, 184)
             Me.txtCopehole.Name = "txtCopehole"
+            Me.txtCopehole.Tag = "Cope holes, r [mm]"
             Me.txtCopehole.Size = New System.Drawing.Size(60, 20)
             Me.txtCopehole.TabIndex = 19
             '

@@ -49,25 +49,20 @@ Namespace aWeld
         ''' input becomes the joint, it is calculated and the main window redrawn.
         ''' </summary>
         Private Sub btnCalculate_Click(sender As Object, e As EventArgs) Handles btnCalculate.Click
-            For Each t As TextBox In {txtN, txtMy, txtMz, txtVz, txtVy, txta1, txta2, txtCopehole}
-                If Not IsNumeric(t.Text) Then
-                    Dim l As Control = Controls("lbl" & t.Name.Substring(3))
-                    MsgBox(If(l Is Nothing, chkCopehole.Text, l.Text) & " is not a number.", MsgBoxStyle.Exclamation)
-                    Return
-                End If
-            Next
+            Dim v() As Single = frmWeldDetail.ReadNumbers(txtN, txtMy, txtMz, txtVz, txtVy, txta1, txta2, txtCopehole)
+            If v Is Nothing Then Exit Sub
             ProfWeld = ProfListSteel(cboSection.SelectedIndex)
-            WeldJoint.N = txtN.Text
-            WeldJoint.My = txtMy.Text
-            WeldJoint.Mz = txtMz.Text
-            WeldJoint.Vz = txtVz.Text
-            WeldJoint.Vy = txtVy.Text
-            weldJ1.aFW = txta1.Text
-            weldJ2.aFW = txta2.Text
+            WeldJoint.N = v(0)
+            WeldJoint.My = v(1)
+            WeldJoint.Mz = v(2)
+            WeldJoint.Vz = v(3)
+            WeldJoint.Vy = v(4)
+            weldJ1.aFW = v(5)
+            weldJ2.aFW = v(6)
             weldJ1.type = If(cboSide1.SelectedIndex = 1, sWtype.Fillet, sWtype.V)
             weldJ2.type = If(cboSide2.SelectedIndex = 1, sWtype.Fillet, sWtype.V)
             WeldJoint.respCopehole = chkCopehole.Checked
-            WeldJoint.Copehole = txtCopehole.Text
+            WeldJoint.Copehole = v(7)
             WeldJoint.respEndweld = chkEndweld.Checked
             WeldJoint.respSimplified = chkSimplified.Checked
             CalcWeldJoint()
