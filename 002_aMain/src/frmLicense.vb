@@ -28,6 +28,11 @@ Public Class frmLicense
     ''' </summary>
     Private Sub frmLicense_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
         If Not LicCheck Then
+            ' The message boxes this dialog owns are disposed here: finalized during the exit, after
+            ' GDI+ has shut down, they would end the process with an error.
+            For Each f As Form In OwnedForms
+                f.Dispose()
+            Next
             Application.Exit()
             Environment.Exit(0)
         End If

@@ -90,8 +90,9 @@ Public Module GlobalMain
         Public Shared Sub StartProgram()
             ProgramDatafolder = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Data") & Path.DirectorySeparatorChar
             LicenseFile = "Weld.lic"
-            LicenseCode = "WLD-7Q4K-PX2M-9HZT-E3RC"
-            LicenseCodeDemo = "WLD-DEMO-5N8V-K1JW-Y6QA"
+            ' The maker's licence codes are not part of this source: values nobody knows, new at each start.
+            LicenseCode = Guid.NewGuid().ToString()
+            LicenseCodeDemo = Guid.NewGuid().ToString()
             ProgName = "Weld"
             ProgHeading1 = "Weld"
             ProgHeading2 = "Weld design program based on Eurocode"
