@@ -87,6 +87,8 @@ Public Class EditorTests
         Assert.Equal(250.0F, Prof.h)
         Assert.Equal(250.0F, ProfWeld.h)
         Assert.Equal(2 * 200 * 10 + 230 * 6.5F, ProfWeld.Ax)
+        Assert.NotEmpty(ProfWeld.RectWeld)
+        Assert.NotEmpty(ProfWeld.weldPoint)
     End Sub
 
 End Class

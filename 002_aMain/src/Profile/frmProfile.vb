@@ -108,11 +108,15 @@ Namespace Profile
         End Sub
 
         ''' <summary>
-        ''' The joint module's section (ProfWeld) takes the edits of its entry.
+        ''' The joint module's section (ProfWeld) takes the edits of its entry, with its weld group
+        ''' calculated, as a joint picture still shown repaints it.
         ''' </summary>
         Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnOK.Click
             If Not Apply() Then Exit Sub
-            If iWeld >= 0 Then ProfWeld = ProfListSteel(iWeld)
+            If iWeld >= 0 Then
+                ProfWeld = ProfListSteel(iWeld)
+                CalcWeldJoint()
+            End If
             DialogResult = DialogResult.OK
         End Sub
 
