@@ -43,6 +43,7 @@ Public Class FatigueTests
         Assert.Equal(0.6F - 8 / 13.0F * 0.09F, WeldFatList(20)(20).X, 4)
         Assert.Equal(WeldFatList(6)(20).X, WeldFatList(3)(20).X)
         Assert.Equal(WeldFatList(50)(20).X, WeldFatList(80)(20).X)
+        Assert.Equal(WeldFatList(50)(20).X, WeldFatList(300)(20).X)
     End Sub
 
     <Fact>

@@ -99,7 +99,8 @@ Public Module GlobalWeld
     Public WeldJoint As sWeldJoint
 
     ''' <summary>
-    ''' The DNV root-failure limit curve (x = 2a/t, y = z/t) for every whole thickness 1 to 100 mm.
+    ''' The DNV root-failure limit curve (x = 2a/t, y = z/t) for every whole thickness 1 to 500 mm,
+    ''' as far as plate thicknesses go in this program.
     ''' </summary>
     Public WeldFatList As New Dictionary(Of Integer, List(Of PointF))
 
@@ -111,7 +112,7 @@ Public Module GlobalWeld
         Dim tt() As Integer = {6, 12, 25, 50}
         Dim rows As List(Of String()) = ReadDataFile("WeldDataFatigue.txt")
         WeldFatList.Clear()
-        For t As Integer = 1 To 100
+        For t As Integer = 1 To 500
             Dim k As Integer = 0
             While k < 2 AndAlso t > tt(k + 1)
                 k += 1
