@@ -985,7 +985,12 @@ ErrH:
         ' for real printing.
         PrintPreviewDialog1.Document = PrintDocument1
         PrintPreviewDialog1.StartPosition = FormStartPosition.CenterScreen
+        ' Mono's preview prints through a status-dialog controller that it finds (one the printer
+        ' dialog set) and leaves its own on the document: it gets a plain one, and the old comes back.
+        Dim controller As PrintController = PrintDocument1.PrintController
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then PrintDocument1.PrintController = New StandardPrintController
         PrintPreviewDialog1.ShowDialog(Me)
+        PrintDocument1.PrintController = controller
     End Sub
     Delegate Sub ShowPrintDialogDelegate()
     ''' <summary>
@@ -1068,7 +1073,10 @@ ErrH:
 
         PrintPreviewDialog1.Document = PrintDocument1
         PrintPreviewDialog1.StartPosition = FormStartPosition.CenterScreen
+        Dim controller As PrintController = PrintDocument1.PrintController
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then PrintDocument1.PrintController = New StandardPrintController
         PrintPreviewDialog1.ShowDialog(Me)
+        PrintDocument1.PrintController = controller
     End Sub
 
     Private Sub CodeCheckMenuItem_Click(sender As Object, e As EventArgs)
