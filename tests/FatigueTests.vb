@@ -32,6 +32,10 @@ Public Class FatigueTests
         Assert.True(weldDF.UF_DNV < 1)
         Calculate(frm, "txtz", "20")      ' z/t = 1.67 above the curves' top (1.32)
         Assert.True(weldDF.UF_DNV < 1)
+        WeldFatList(12)(12) = New PointF(1, 0.36F)  ' a kink above the segment that z/t = 0.315 lies on
+        frm.Controls("txts").Text = "4.8"           ' 2a/t = 0.2, left of that segment's x 0.315
+        Calculate(frm, "txtz", "3.78")
+        Assert.True(weldDF.UF_DNV < 1)
         frm.Close()
     End Sub
 

@@ -218,9 +218,9 @@ Public Class cDrawWeld
         r2 = weld.z / weld.t
         i = 0
         Dim c As Integer = WeldFatList(weld.t).Count
-        ' Walks along the thickness curve to the first point whose y reaches z/t. Above the curve's
-        ' top (z/t over 1.32) it stops at the last point, and the last segment is extended.
-        While i < c - 1 AndAlso WeldFatList(weld.t)(i).y < r2
+        ' Walks along the thickness curve to the segment whose upper point first reaches z/t. Above
+        ' the curve's top (z/t over 1.32) it stops at the last segment, which is extended.
+        While i < c - 2 AndAlso WeldFatList(weld.t)(i + 1).y < r2
             i += 1
         End While
         ' Capping i at 43 keeps i + 1 at 44 or below.
