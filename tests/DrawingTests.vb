@@ -126,4 +126,30 @@ Public Class DrawingTests
         Assert.InRange((t0 + t1) / 2 - (x0 + x1) / 2, -2, 2)
     End Sub
 
+    ''' <summary>
+    ''' The section page lists every property and capacity record, a row each under its heading.
+    ''' </summary>
+    <Fact>
+    Public Sub SectionPageListsEveryPropertyAndCapacityRecord()
+        LoadAsFrmMain()
+        Prof.propRecord = New List(Of sRecord) From {New sRecord With {.Symbol = "A = ", .Value = "53.8 cm2"}}
+        Prof.capRecord = New List(Of sRecord) From {New sRecord With {.Symbol = "N = ", .Value = "1"}, New sRecord With {.Symbol = "V = ", .Value = "2"}}
+        Dim bmp As New Bitmap(827, 1169)
+        Dim g = Graphics.FromImage(bmp)
+        g.Clear(Color.White)
+        Dim p As New Helpers.cPrintProfile(New Printing.PrintPageEventArgs(g, New Rectangle(50, 50, 727, 1069), New Rectangle(0, 0, 827, 1169), New Printing.PageSettings()))
+        p.PreparePrint()
+        p.PrintProfProperty()
+        Dim row As Single = A4.Row
+        p.PrintProfCapacity()
+        Assert.Equal(3.0, Math.Round((A4.Row - row) / A4.RowHeight_A8))    ' "Capacity:" and both records
+        Dim inked = 0
+        For x = A4.Col4(1) To A4.Col4(1) + 60
+            For y = row + A4.RowHeight_A8 To row + 2 * A4.RowHeight_A8 - 1
+                If Ink(bmp.GetPixel(x, y)) Then inked += 1
+            Next
+        Next
+        Assert.True(inked > 20)      ' the one property record
+    End Sub
+
 End Class

@@ -198,7 +198,7 @@ Public Class cPrintProfile
         x = GlobalWritePrint.A4.Row
         x += GlobalWritePrint.A4.RowHeight_A8
         j = 0
-        Do Until j >= GlobalProfile.Prof.propRecord.Count - 1
+        Do Until j >= GlobalProfile.Prof.propRecord.Count
             tname = GlobalProfile.Prof.propRecord(j).Symbol
             tname += GlobalProfile.Prof.propRecord(j).Value
             prgr.DrawString(tname, GlobalWritePrint.Font_T8, GlobalWritePrint.Blackbrush, GlobalWritePrint.A4.Col4(1), x)
@@ -217,7 +217,7 @@ Public Class cPrintProfile
         x = GlobalWritePrint.A4.Row + GlobalWritePrint.A4.RowHeight_A8
         j = 0
 
-        Do Until j >= GlobalProfile.Prof.capRecord.Count - 1
+        Do Until j >= GlobalProfile.Prof.capRecord.Count
             tname = GlobalProfile.Prof.capRecord(j).Symbol
             tname += GlobalProfile.Prof.capRecord(j).Value
             prgr.DrawString(tname, GlobalWritePrint.Font_T8, GlobalWritePrint.Blackbrush, GlobalWritePrint.A4.Col4(2), x)
