@@ -130,6 +130,9 @@ Public Class DetailCapacityTests
         weldC2.respInactive = False
         Assert.True(PrintDark(70, 420) > 1000)
         Assert.True(PrintDark(440, 780) > onlyA + 1000)
+        Using bmp As New Bitmap(400, 300), g = Graphics.FromImage(bmp)    ' the per-size table of a double fillet
+            Call New Helpers.DrawWeldTables(bmp, 9, g).DrawCapacityTableDiff(weldD1, New List(Of sWeldCap))
+        End Using
     End Sub
 
 End Class

@@ -435,11 +435,11 @@ Public Class DrawWeldTables
         Dim s As String
         Dim maxCol As Integer
         Dim x() As Single
-        ' Type 1 needs four data columns and type 3 needs five; Col10 divides the bitmap width
-        ' evenly among them.
+        ' Type 1 needs four data columns and every other type five, as in the headings below;
+        ' Col10 divides the bitmap width evenly among them.
         If weld.type = 1 Then
             maxCol = 4
-        ElseIf weld.type = 3 Then
+        Else
             maxCol = 5
         End If
 
