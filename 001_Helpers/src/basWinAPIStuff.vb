@@ -33,7 +33,7 @@ Public Module basWinAPIStuff
             ' get parent rect
             DwmGetWindowAttribute(hwnd, DWMWA_EXTENDED_FRAME_BOUNDS, r, sizeRECT)
             Dim parentRect As Rectangle = Nothing
-            Dim parentText As String = GetWindowText(hwnd).TrimEnd(Chr(3))
+            Dim parentText As String = GetWindowText(hwnd).TrimEnd(Chr(0))
             ' Windows whose trimmed title is empty are skipped, together with their children.
             If (parentText <> Nothing) Then
                 ' Widening by the pen width lets the highlight frame be drawn outside the window.

@@ -118,6 +118,7 @@ Public Class frmWinCap
         ' The screen is copied before the form is shown, so the snapshot never contains this
         ' overlay.
         g.CopyFromScreen(m_rScreen.Left, m_rScreen.Top, 0, 0, m_bmScreen.Size, CopyPixelOperation.SourceCopy)
+        g.Dispose()
 
         ' maximize form
         Me.WindowState = FormWindowState.Maximized
@@ -147,9 +148,9 @@ Public Class frmWinCap
             Dim hwnd As IntPtr = it.Key
 
             Dim r As Rectangle = it.Value.Parent.Rect
-            ' Example: Left -200 with Width 200 gives a right edge at x = 0; with Top 10 and
-            ' Height 300, 10 - 300 is negative, so the entry is removed.
-            If (r.Left + r.Width) <= 0 AndAlso (r.Top - r.Height) <= 0 Then
+            ' Example: Left -200 with Width 200 gives a right edge at x = 0; with Top -300 and
+            ' Height 300 the bottom edge is at y = 0 too, so the entry is removed.
+            If (r.Left + r.Width) <= 0 AndAlso (r.Top + r.Height) <= 0 Then
                 removeList.Add(it.Key)
             End If
             ' A window can be added to removeList twice if both tests match; the second Remove
@@ -363,6 +364,9 @@ Public Class frmWinCap
             ' Both sides must be strictly greater than m_DRAG_LIMIT; otherwise the release is
             ' handled as a click on the highlighted window.
             If (m_rRubberBand.Width > m_DRAG_LIMIT AndAlso m_rRubberBand.Height > m_DRAG_LIMIT) Then
+                ' As for a click below, the repaint shows only the plain snapshot.
+                m_boolDrawCrossHair = False
+
                 ' redraw screen
                 Me.Refresh()
 
@@ -405,8 +409,8 @@ Public Class frmWinCap
                     ' gives X 100, Width 400 again.
                     Dim bm As New Bitmap(rTight.Width, rTight.Height, Imaging.PixelFormat.Format32bppArgb)
                     Dim gBm As Graphics = Graphics.FromImage(bm)
-                    ' Same shift from client to screen coordinates as the rectangle capture.
-                    gBm.CopyFromScreen(m_rScreen.Left + rTight.Left, m_rScreen.Top + rTight.Top, 0, 0, bm.Size, CopyPixelOperation.SourceCopy)
+                    ' The window rectangles are already in screen coordinates.
+                    gBm.CopyFromScreen(rTight.Left, rTight.Top, 0, 0, bm.Size, CopyPixelOperation.SourceCopy)
 
                     ' draw a nice border around the image (not required, but nice)
                     Dim r As New Rectangle(0, 0, rTight.Width - 1, rTight.Height - 1)
