@@ -99,7 +99,7 @@ Public Class cDrawProf200
             Case 220 ' IPE
                 DrawDim(-SCF * Prof.b1 / 2, SCF * Prof.h + [Ext20], SCF * Prof.b1, "H", "b")
                 DrawDim(SCF * Prof.b1 / 2 + Ext30, 0, SCF * Prof.h, "V", "h")
-                DrawDim(-SCF * Prof.b1 / 2, SCF * Prof.h / 4, SCF * Prof.tw, "HR", "tw")
+                DrawDim(SCF * (-Prof.b1 / 2 + Prof.a), SCF * Prof.h / 4, SCF * Prof.tw, "HR", "tw")
                 DrawDim(-SCF * Prof.b1 / 2 - [Ext15], 0, SCF * Prof.tf1, "VD", "tf")
                 DrawCOG(SCF * Prof.eyel, SCF * Prof.ezel)
             Case 221 ' L Rolled

@@ -89,7 +89,7 @@ Public Class cDrawProf400
                     ' CStr prints the raw value with no fixed decimals, unlike the "#0.0" format
                     ' used for ezel.
                     DrawDim(-SCF * (GlobalProfile.Prof.sttw / 2 + GlobalProfile.Prof.sta), SCF * GlobalProfile.Prof.sth + Ext20, SCF * GlobalProfile.Prof.stb, "H", CStr(GlobalProfile.Prof.stb))
-                    DrawDim(-Ext20, 0, SCF * GlobalProfile.Prof.sth, "V", CStr(GlobalProfile.Prof.sth))
+                    DrawDim(-SCF * GlobalProfile.Prof.sta - Ext20, 0, SCF * GlobalProfile.Prof.sth, "V", CStr(GlobalProfile.Prof.sth))
                     DrawDim(-SCF * GlobalProfile.Prof.sttw / 2, SCF * GlobalProfile.Prof.sth / 4, SCF * GlobalProfile.Prof.sttw, "HR", CStr(GlobalProfile.Prof.sttw))
                     DrawDim(SCF * (GlobalProfile.Prof.stb - GlobalProfile.Prof.sta) + Ext15, SCF * (GlobalProfile.Prof.sth - GlobalProfile.Prof.sttf), SCF * GlobalProfile.Prof.sttf, "VD", CStr(GlobalProfile.Prof.sttf))
                     If GlobalProfile.Prof.sta <> 0 Then

@@ -490,13 +490,13 @@ Public Class cDrawProfWeld
                 i1 = WeldJoint.Copehole
                 ' A quarter circle of radius i1 sweeping 0° to 90° (clockwise in GDI+) sits below
                 ' the top flange line. The bottom one sweeps 0° to −90° above the bottom flange
-                ' line. The outline is drawn before the white fill.
-                gr.DrawPie(BlackPen1, -SCF * i1, SCF * prof.tf1 - SCF * i1, 2 * SCF * i1, 2 * SCF * i1, 0, 90)
+                ' line. The white fill is drawn before the outline.
                 gr.FillPie(Whitebrush, -SCF * i1, SCF * prof.tf1 - SCF * i1, 2 * SCF * i1, 2 * SCF * i1, 0, 90)
+                gr.DrawPie(BlackPen1, -SCF * i1, SCF * prof.tf1 - SCF * i1, 2 * SCF * i1, 2 * SCF * i1, 0, 90)
 
 
-                gr.DrawPie(BlackPen1, -SCF * i1, SCF * (prof.h - prof.tf2) - SCF * i1, 2 * SCF * i1, 2 * SCF * i1, 0, -90)
                 gr.FillPie(Whitebrush, -SCF * i1, SCF * (prof.h - prof.tf2) - SCF * i1, 2 * SCF * i1, 2 * SCF * i1, 0, -90)
+                gr.DrawPie(BlackPen1, -SCF * i1, SCF * (prof.h - prof.tf2) - SCF * i1, 2 * SCF * i1, 2 * SCF * i1, 0, -90)
             Else
                 i1 = 0
             End If

@@ -393,7 +393,7 @@ Public Class cDrawWeld
         gr.DrawArc(arrowPen, 3 * dx + 1.5F * dx - rad, 7 * dy - rad, 2 * rad, 2 * rad, 180, GlobalSetupSteelWeld.SetupWeld.weldA_Grooveangle)
 
         DrawDim(3 * dx, 7 * dy + Ext15, 1.5 * dx, "H", "s")
-        DrawDim(2.5 * dx - s, 7 * dy + Ext15, 0.5 * dx, "HL", "z")
+        DrawDim(2.5 * dx, 7 * dy + Ext15, 0.5 * dx, "HL", "z")
 
         ' Weld B is the mirror image of weld A about the dash-dot line at x = 5dx.
         Point(0).X = 5.5 * dx
@@ -537,6 +537,7 @@ Public Class cDrawWeld
             Case GlobalSetupSteelWeld.sWtype.VHV  ' Fillet, PP
                 gr.TranslateTransform(5 * dx, 7 * dy)
                 weld.aa = weld.aaR
+                aa = SCF * weld.aa ' DrawFilletRight draws its throat line from aa
                 DrawFilletRight(weld, 0)
                 gr.TranslateTransform(-2 * dx + s, 0)
 
