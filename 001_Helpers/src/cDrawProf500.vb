@@ -103,9 +103,11 @@ Public Class cDrawProf500
         ' When respTunnthick is set, every segment is a 4-pixel black line whatever its t.
         If prof.respTunnthick Then 'Thickness should be ignored
 
+            Dim pen4 As New Pen(Color.Black, 4)
             For i = 0 To prof.Tunn.Count - 2
-                gr.DrawLine(New Pen(Color.Black, 4), SCF * (prof.Tunn(i).y - cy), SCF * (bz - prof.Tunn(i).z), SCF * (prof.Tunn(i + 1).y - cy), SCF * (bz - prof.Tunn(i + 1).z))
+                gr.DrawLine(pen4, SCF * (prof.Tunn(i).y - cy), SCF * (bz - prof.Tunn(i).z), SCF * (prof.Tunn(i + 1).y - cy), SCF * (bz - prof.Tunn(i + 1).z))
             Next
+            pen4.Dispose()
 
         Else
 

@@ -437,6 +437,7 @@ Public Class cDrawProfWeld
                 pen11.DashStyle = DashStyle.DashDot
                 gr.DrawLine(pen11, 0, SCF * prof.tf1, L, SCF * prof.tf1)
                 gr.DrawLine(pen11, 0, SCF * (prof.h - prof.tf2), L, SCF * (prof.h - prof.tf2))
+                pen11.Dispose()
 
             Case -1
                 gr.DrawLine(BlackPen0, 0, SCF * (prof.h - prof.tf2), L, SCF * (prof.h - prof.tf2))
@@ -479,6 +480,7 @@ Public Class cDrawProfWeld
         ' Draw Normal force arrow N in cdText style
         gr.DrawLine(pen1, Ext15, SCF * prof.h / 2, 3 * Ext15, SCF * prof.h / 2)
         gr.DrawString("N", Font_A12b, Blackbrush, Ext30, 0.35 * SCF * prof.h)
+        pen1.Dispose() : capArrow.Dispose()
 
 
         'Draw cope holes only where both profile and joint have them
@@ -627,6 +629,7 @@ Public Class cDrawProfWeld
                 ' Draw Normal force arrow N in cdText style
                 gr.DrawLine(pen1, Ext15, SCF * prof.h / 2, 3 * Ext15, SCF * prof.h / 2)
                 gr.DrawString("N", Font_A12b, Blackbrush, Ext30, 0.35 * SCF * prof.h)
+                pen1.Dispose() : capArrow.Dispose()
 
                 recth = New Rectangle(0, 0, Gap08, SCF * prof.h)
                 gr.FillRectangle(Horizontal, recth)

@@ -411,6 +411,7 @@ Public Class cDrawWeld
         ' Here the arc starts at 0° and sweeps a negative angle, counter-clockwise on screen, to
         ' mirror weld A's arc.
         gr.DrawArc(arrowPen, 7 * dx - 1.5F * dx - rad, 7 * dy - rad, 2 * rad, 2 * rad, 0, -GlobalSetupSteelWeld.SetupWeld.weldB_Grooveangle)
+        arrowPen.Dispose() : arrowHead.Dispose()
 
     End Sub
     Sub DrawWeldGap()
@@ -758,6 +759,7 @@ Public Class cDrawWeld
 
         gr.DrawLine(arrowPen, -0.5F * sz, -sz, -0.5F * sz + 0.2F * sz, -sz - 0.1F * sz)
         gr.DrawString("V", Font_A12b, Blackbrush, -0.5 * sz + 0.2 * sz, -sz - 0.1 * sz - Ext10)
+        arrowPen.Dispose() : arrowHead.Dispose()
 
         ' At 45° from the root corner, the throat line is sz/√2 long (212 px for sz = 300) and
         ' meets the hypotenuse; the Gap04 ticks form a right-angle mark there.
@@ -831,6 +833,7 @@ Public Class cDrawWeld
 
         gr.DrawLine(arrowPen, -0.5F * s, -dh, -0.5F * s + 0.2F * s, -dh - 0.1F * s)
         gr.DrawString("V", Font_A12b, Blackbrush, -0.5 * s + 0.2 * s, -dh - 0.1 * s)
+        arrowPen.Dispose() : arrowHead.Dispose()
 
         ' The throat line is turned by betaPP and drawn aa long on the same scale as s, then the
         ' rotation is undone.

@@ -55,6 +55,7 @@ Public Class cPrintProfile
         GlobalWritePrint.FontSize = 6
         BmpA = New Bitmap(GlobalWritePrint.A4.Pic1W, GlobalWritePrint.A4.Pic1H)
         mDrawProfile.DrawProfile(GlobalProfile.Prof, BmpA, GlobalWritePrint.FontSize, prgr)
+        BmpA.Dispose()
         ' Clears the translation again so text printed afterwards on the same Graphics uses page
         ' coordinates.
         prgr.ResetTransform()
