@@ -244,6 +244,7 @@ Public Class frmMain
 
 
         treeMain.CollapseAll()
+        grg.Dispose()
 
     End Sub
 
@@ -382,10 +383,12 @@ Public Class frmMain
         FileNamePath = Me.mnuRec2.Text.Substring(3)
 
         GlobalFile.Openfile(FileNamePath)
+        FilePath = System.IO.Path.GetDirectoryName(FileNamePath)
+        FileName = System.IO.Path.GetFileName(FileNamePath)
 
         UpdateGui(respProgram)
 
-        ' The title uses FileName as it stands; this handler itself sets only FileNamePath.
+        ' FilePath and FileName follow the opened file, as after Open, for the title and Save As.
         ProgHeading = ProgName + " +" + SetupWeld.CountryName + ":  " + FileName
 
         Me.Text = ProgHeading
@@ -412,6 +415,8 @@ ErrH:
         FileNamePath = Me.mnuRec1.Text.Substring(3)
 
         GlobalFile.Openfile(FileNamePath)
+        FilePath = System.IO.Path.GetDirectoryName(FileNamePath)
+        FileName = System.IO.Path.GetFileName(FileNamePath)
 
         UpdateGui(respProgram)
 
@@ -567,6 +572,8 @@ ErrH:
         FileNamePath = Me.mnuRec4.Text.Substring(3)
 
         GlobalFile.Openfile(FileNamePath)
+        FilePath = System.IO.Path.GetDirectoryName(FileNamePath)
+        FileName = System.IO.Path.GetFileName(FileNamePath)
 
         UpdateGui(respProgram)
 
@@ -592,6 +599,8 @@ ErrH:
         FileNamePath = Me.mnuRec3.Text.Substring(3)
 
         GlobalFile.Openfile(FileNamePath)
+        FilePath = System.IO.Path.GetDirectoryName(FileNamePath)
+        FileName = System.IO.Path.GetFileName(FileNamePath)
 
         UpdateGui(respProgram)
 
