@@ -106,7 +106,7 @@ Public Class DrawWeldTables
 
         ' Only type 4 takes the left/right layout; every other type value, including ones not
         ' named anywhere here, takes the single-value layout.
-        If weld.type = 4 Then
+        If weld.type = GlobalSetupSteelWeld.sWtype.VHV Then
             DrawDetailTable3(weld, gap)
         Else
             DrawDetailTable2(weld, gap)
@@ -181,7 +181,7 @@ Public Class DrawWeldTables
 
         ' gap is listed only for weld types 0 and 1 and only when it is nonzero; otherwise aeff
         ' takes that row.
-        If weld.type = 0 Or weld.type = 1 Then
+        If weld.type = GlobalSetupSteelWeld.sWtype.Fillet Or weld.type = GlobalSetupSteelWeld.sWtype.V Then
             If gap <> 0 Then
                 gr.DrawString("gap = ", Font, GlobalWritePrint.Blackbrush, Col(0), Row)
                 gr.DrawString(Format(gap, "#0.0") + " mm", Font, GlobalWritePrint.Blackbrush, Col(1), Row)
@@ -225,9 +225,9 @@ Public Class DrawWeldTables
             gr.DrawString("(Eq 4.1b EC1993-1-8, dir. method)", Font, GlobalWritePrint.Blackbrush, Col(1) + Gap30, Row)
         End If
 
-        ' The fatigue block appears only when GlobalMain.Main.respProgram is 503; for every other
+        ' The fatigue block appears only when GlobalMain.Main.respProgram is Weld50_3; for every other
         ' value the plate control follows the weld control directly.
-        If GlobalMain.Main.respProgram = 503 Then
+        If GlobalMain.Main.respProgram = GlobalMain.enumProgramNumbers.Weld50_3 Then
 
             Row += 2 * RowHeight
             gr.DrawString("Fatigue control:", FontBU, GlobalWritePrint.Blackbrush, Col(0), Row)
@@ -341,7 +341,7 @@ Public Class DrawWeldTables
         gr.DrawString("Weld control: (Left/Right)", FontBU, GlobalWritePrint.Blackbrush, Col(0), Row)
         Row += RowHeight
 
-        If weld.type = 0 Or weld.type = 1 Then
+        If weld.type = GlobalSetupSteelWeld.sWtype.Fillet Or weld.type = GlobalSetupSteelWeld.sWtype.V Then
             If gap <> 0 Then
                 gr.DrawString("gap = ", Font, GlobalWritePrint.Blackbrush, Col(0), Row)
                 gr.DrawString(Format(gap, "#0.0") + " mm", Font, GlobalWritePrint.Blackbrush, Col(1), Row)
@@ -437,7 +437,7 @@ Public Class DrawWeldTables
         Dim x() As Single
         ' Type 1 needs four data columns and every other type five, as in the headings below;
         ' Col10 divides the bitmap width evenly among them.
-        If weld.type = 1 Then
+        If weld.type = GlobalSetupSteelWeld.sWtype.V Then
             maxCol = 4
         Else
             maxCol = 5
@@ -496,7 +496,7 @@ Public Class DrawWeldTables
         Row += 2 * RowHeight
 
 
-        If weld.type = 1 Then
+        If weld.type = GlobalSetupSteelWeld.sWtype.V Then
 
             gr.DrawString("Weld a (mm)", Font, GlobalWritePrint.Blackbrush, Col(0), Row)
             gr.DrawString("A mm2/mm", Font, GlobalWritePrint.Blackbrush, Col(1), Row)
@@ -526,7 +526,7 @@ Public Class DrawWeldTables
             Else
                 gr.FillRectangle(Brushes.LightGray, r)
             End If
-            If weld.type = 1 Then
+            If weld.type = GlobalSetupSteelWeld.sWtype.V Then
                 gr.DrawString(Format(weldRes(i).a, "#0.0"), Font, GlobalWritePrint.Blackbrush, Col(0), Row)
                 gr.DrawString(Format(weldRes(i).ax, "#0"), Font, GlobalWritePrint.Blackbrush, Col(1), Row)
                 ' Fz and Fx are divided by 1000 and rounded to whole numbers to match the kN

@@ -4,6 +4,7 @@ Imports System.Drawing.Text
 Imports Globals.GlobalWritePrint
 Imports Globals.GlobalProfile
 Imports Globals.GlobalWeld
+Imports Globals.GlobalSetupSteelWeld
 
 Public Class cDrawProfWeld
     Inherits cDrawUtility
@@ -152,7 +153,7 @@ Public Class cDrawProfWeld
                 ' Types 1 and 3 draw only a white circle of radius r2 at depth t. Any other type
                 ' adds nothing.
                 Select Case weld1.type
-                    Case 0, 2
+                    Case sWtype.Fillet, sWtype.HV
                         '  r    2 x aa
                         '     ------
                         Rect3 = New RectangleF(-SCF * prof.rw2o, SCF * (prof.t - weld1.p), SCF * 2 * prof.rw2o, SCF * 2 * prof.rw2o)
@@ -162,7 +163,7 @@ Public Class cDrawProfWeld
                         Rect4 = New RectangleF(-SCF * prof.rw2i, SCF * (prof.t - weld1.p + weld1.aa), SCF * 2 * prof.rw2i, SCF * 2 * prof.rw2i)
                         gr.FillEllipse(WhiteHatch, Rect4)
                         gr.DrawEllipse(BlackPen0, Rect4)
-                    Case 1, 3
+                    Case sWtype.V, sWtype.PP
 
                         Rect3 = New RectangleF(-SCF * prof.r2, SCF * prof.t, SCF * 2 * prof.r2, SCF * 2 * prof.r2)
                         gr.FillEllipse(WhiteHatch, Rect3)
@@ -339,10 +340,10 @@ Public Class cDrawProfWeld
                 ' For a circular bracing, type 0 becomes 1 and type 2 becomes 3; other types are
                 ' left as they are. The symbol drawn below therefore shows the remapped type.
                 Select Case weld1.type
-                    Case 0
-                        weld1.type = 1
-                    Case 2
-                        weld1.type = 3
+                    Case sWtype.Fillet
+                        weld1.type = sWtype.V
+                    Case sWtype.HV
+                        weld1.type = sWtype.PP
                 End Select
 
                 ' The symbol offsets are fractions of the outer weld radius, so the symbol moves

@@ -86,7 +86,7 @@ Public Class frmMain
 
         ' The program starts in the Weld-Detail module: UpdateGui at the end of the constructor
         ' selects the node that matches this code.
-        respProgram = 502
+        respProgram = enumProgramNumbers.Weld50_2
         Demo = True
         Demo = False
 
@@ -177,14 +177,14 @@ Public Class frmMain
         treeMain.SelectedNode = Nothing
 
         Select Case prog
-            Case 501
+            Case enumProgramNumbers.Weld50_1
                 treeMain.SelectedNode = SearchTheTreeView(treeMain, "Weld-Capacity")
 
-            Case 502
+            Case enumProgramNumbers.Weld50_2
                 treeMain.SelectedNode = SearchTheTreeView(treeMain, "Weld-Detail")
-            Case 503
+            Case enumProgramNumbers.Weld50_3
                 treeMain.SelectedNode = SearchTheTreeView(treeMain, "Weld-Fatigue")
-            Case 504
+            Case enumProgramNumbers.Weld50_4
                 treeMain.SelectedNode = SearchTheTreeView(treeMain, "Weld-Joint")
             Case Else
 
@@ -1151,14 +1151,14 @@ ErrH:
                 ' node, which raises AfterSelect again and rebuilds that module's panels; e.g.
                 ' respProgram 503 selects Nodes(3).Nodes(2), Weld-Fatigue.
                 Select Case respProgram
-                    Case 501
+                    Case enumProgramNumbers.Weld50_1
                         treeMain.SelectedNode = treeMain.Nodes(3).Nodes(0)
 
-                    Case 502
+                    Case enumProgramNumbers.Weld50_2
                         treeMain.SelectedNode = treeMain.Nodes(3).Nodes(1)
-                    Case 503
+                    Case enumProgramNumbers.Weld50_3
                         treeMain.SelectedNode = treeMain.Nodes(3).Nodes(2)
-                    Case 504
+                    Case enumProgramNumbers.Weld50_4
                         treeMain.SelectedNode = treeMain.Nodes(3).Nodes(3)
 
                 End Select
@@ -1175,13 +1175,13 @@ ErrH:
                 End If
 
                 Select Case respProgram
-                    Case 501
+                    Case enumProgramNumbers.Weld50_1
                         treeMain.SelectedNode = treeMain.Nodes(3).Nodes(0)
-                    Case 502
+                    Case enumProgramNumbers.Weld50_2
                         treeMain.SelectedNode = treeMain.Nodes(3).Nodes(1)
-                    Case 503
+                    Case enumProgramNumbers.Weld50_3
                         treeMain.SelectedNode = treeMain.Nodes(3).Nodes(2)
-                    Case 504
+                    Case enumProgramNumbers.Weld50_4
                         treeMain.SelectedNode = treeMain.Nodes(3).Nodes(3)
 
                 End Select
@@ -1205,7 +1205,7 @@ ErrH:
                     ResultsOK = False
                     ' Only the joint module is reselected and rebuilt after a section change; for
                     ' the other modules the selection stays on Section Steel.
-                    If respProgram = 504 Then
+                    If respProgram = enumProgramNumbers.Weld50_4 Then
                         treeMain.SelectedNode = SearchTheTreeView(treeMain, "Weld-Joint")
                     End If
 
@@ -1222,7 +1222,7 @@ ErrH:
                 ' Each module case follows the same steps: it records its code, resets the left
                 ' pane to 30% of the width, and then clears the input, picture and table panels
                 ' and docks a new child form into each.
-                respProgram = 501
+                respProgram = enumProgramNumbers.Weld50_1
 
                 ' 0.3 * Me.Width is a Double narrowed to the Integer SplitterDistance, e.g. 426.6
                 ' becomes 427 for a width of 1422.
@@ -1256,7 +1256,7 @@ ErrH:
                 SplitContainerUDPage2.Show()
 
             Case "Weld-Detail"
-                respProgram = 502
+                respProgram = enumProgramNumbers.Weld50_2
 
                 SplitContainerLR.SplitterDistance = 0.3 * Me.Width
                 Me.SplitContainer1.Panel2.Controls.Clear()
@@ -1283,7 +1283,7 @@ ErrH:
                 Me.SplitContainerUD.Panel2.Controls.Add(SplitContainerUDPage2)
                 SplitContainerUDPage2.Show()
             Case "Weld-Fatigue"
-                respProgram = 503
+                respProgram = enumProgramNumbers.Weld50_3
 
                 SplitContainerLR.SplitterDistance = 0.3 * Me.Width
                 Me.SplitContainer1.Panel2.Controls.Clear()
@@ -1311,7 +1311,7 @@ ErrH:
                 SplitContainerUDPage2.Show()
 
             Case "Weld-Joint"
-                respProgram = 504
+                respProgram = enumProgramNumbers.Weld50_4
 
                 SplitContainerLR.SplitterDistance = 0.3 * Me.Width
                 Me.SplitContainer1.Panel2.Controls.Clear()

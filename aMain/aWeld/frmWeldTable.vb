@@ -11,11 +11,11 @@ Namespace aWeld
 
         Private Sub frmWeldTable_Load(sender As Object, e As EventArgs) Handles MyBase.Load
             ' The capacity table fits its panel; only the detail table scrolls.
-            If respProgram = 501 Then AutoScrollMinSize = Size.Empty
+            If respProgram = enumProgramNumbers.Weld50_1 Then AutoScrollMinSize = Size.Empty
         End Sub
 
         Private Sub frmWeldTable_Paint(sender As Object, e As PaintEventArgs) Handles MyBase.Paint
-            If respProgram = 501 Then
+            If respProgram = enumProgramNumbers.Weld50_1 Then
                 PaintWelds(Me, e, Not weldC2.respInactive,
                            Sub(bmp, g, b) Call New Helpers.DrawWeldTables(bmp, FontSize, g).DrawCapacityTable(If(b, weldC2, weldC1)))
             Else
