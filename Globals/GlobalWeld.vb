@@ -197,7 +197,7 @@ Public Module GlobalWeld
     End Function
 
     ''' <summary>
-    ''' Section 4.1: throat, throat angle, bevel height, weld area and root of the weld.
+    ''' Throat, throat angle, bevel height, weld area and root of the weld.
     ''' </summary>
     Public Sub CalcWeldGeometry(ByRef weld As sWeld)
         Dim gap As Single = WeldGap(weld)
@@ -262,7 +262,7 @@ Public Module GlobalWeld
     End Sub
 
     ''' <summary>
-    ''' Section 4.2: the detail weld (and the fatigue weld) under the plate stresses Sig and Tau.
+    ''' The detail weld (and the fatigue weld) under the plate stresses Sig and Tau.
     ''' </summary>
     Public Sub CalcWeldDetail(ByRef weld As sWeld)
         CalcWeldGeometry(weld)
@@ -286,7 +286,7 @@ Public Module GlobalWeld
     End Sub
 
     ''' <summary>
-    ''' Section 4.3: the forces a weld of length l carries, perpendicular (Fz) and along it (Fx), N.
+    ''' The forces a weld of length l carries, perpendicular (Fz) and along it (Fx), N.
     ''' </summary>
     Public Sub CalcWeldCapacity(ByRef weld As sWeld)
         CalcWeldGeometry(weld)

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Section 4.4: ProfWeld welded all round to a plate, flange welds weldJ1 (throat a1) and web welds
+''' The joint: ProfWeld welded all round to a plate, flange welds weldJ1 (throat a1) and web welds
 ''' weldJ2 (a2), type Fillet on both faces and V on one face, under the loads of WeldJoint.
 ''' </summary>
 Partial Public Module GlobalWeld

@@ -8,13 +8,13 @@ Imports CDraw
 Public Class cDrawProf100
     Inherits cDrawUtility
 
-    ''' <summary>
-    ''' Passes the target bitmap, font size and graphics object to the cDrawUtility constructor.
-    ''' </summary>
     Public Sub New()
         MyBase.New()
     End Sub
 
+    ''' <summary>
+    ''' Passes the target bitmap, font size and graphics object to the cDrawUtility constructor.
+    ''' </summary>
     Public Sub New(ByVal bmA As Bitmap, ByVal FontSz As Integer, ByVal g As System.Drawing.Graphics)
         MyBase.New(bmA, FontSz, g)
     End Sub

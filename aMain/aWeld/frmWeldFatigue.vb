@@ -35,7 +35,7 @@ Namespace aWeld
         End Sub
 
         ''' <summary>
-        ''' Section 4.2 on weldDF, then DrawWeldFatigue over an off-screen bitmap: only that drawer
+        ''' CalcWeldDetail on weldDF, then DrawWeldFatigue over an off-screen bitmap: only that drawer
         ''' sets the toe/root verdict UF_DNV (weldDF by reference), which the table shows.
         ''' </summary>
         Sub CalcWeldFatigue()
