@@ -79,10 +79,6 @@ Public Module GlobalMain
         Public Shared Demo As Boolean
         Public Shared LicCheck As Boolean
         Public Shared ResultsOK As Boolean
-        Public Shared respSection As Boolean
-        Public Shared LeftPanel As Single
-        Public Shared aaa As Integer
-        Public Shared A As Integer
 
         ''' <summary>
         ''' Sets the starting values; the data files lie in the Data folder beside the program.
@@ -107,8 +103,6 @@ Public Module GlobalMain
             UpdateInfo = "UpdateInfo.txt"
             respCalc = False
             ResultsOK = False
-            respSection = False
-            LeftPanel = 0.3
         End Sub
     End Class
 

@@ -36,8 +36,7 @@ Public Class DrawWeldTables
     Public Sub DrawDetailTable(ByVal weld As GlobalWeld.sWeld, ByVal gap As Single)
 
 
-        Dim i, k As Integer
-        i = k
+        Dim i As Integer
 
 
         ' Called here but not in DrawDetailTable2 or DrawDetailTable3, so those two rely on this
@@ -59,8 +58,6 @@ Public Class DrawWeldTables
             Col.Add(ext10)
             ext10 += Col10
         Next
-        Dim s, sig As String
-        Dim sa As SizeF
         ' header
         Row = 0
         ' Row starts from zero, so the first line is drawn one RowHeight down, leaving an empty
@@ -111,7 +108,6 @@ Public Class DrawWeldTables
         Else
             DrawDetailTable2(weld, gap)
         End If
-        Dim stra As String
     End Sub
 
 
@@ -123,8 +119,7 @@ Public Class DrawWeldTables
     ''' </summary>
     Public Sub DrawDetailTable2(ByVal weld As GlobalWeld.sWeld, ByVal gap As Single)
 
-        Dim i, k As Integer
-        i = k
+        Dim i As Integer
 
         Dim ext10, Col10 As Single
         Dim sa As SizeF
@@ -137,7 +132,7 @@ Public Class DrawWeldTables
             Col.Add(ext10)
             ext10 += Col10
         Next
-        Dim s, sig As String
+        Dim s As String
         ' header
         Row += RowHeight
 
@@ -192,7 +187,6 @@ Public Class DrawWeldTables
         gr.DrawString(Format(weld.aa, "#0.0") + " mm", Font, GlobalWritePrint.Blackbrush, Col(1), Row)
         Row += RowHeight
 
-        Dim str As String
 
         ' Each UF is bold and coloured by a fixed threshold: above 1 is red, 1 or below is green,
         ' so exactly 1 passes. Example: 1.004 prints as "1.00" in red, because the colour test
@@ -291,8 +285,7 @@ Public Class DrawWeldTables
     ''' </summary>
     Public Sub DrawDetailTable3(ByVal weld As GlobalWeld.sWeld, ByVal gap As Single)
 
-        Dim i, k As Integer
-        i = k
+        Dim i As Integer
 
         Dim ext10, Col10 As Single
         Dim AA As SizeF
@@ -302,7 +295,7 @@ Public Class DrawWeldTables
             Col.Add(ext10)
             ext10 += Col10
         Next
-        Dim s, sig As String
+        Dim s As String
         ' header
         ' Weld force design
         Row += RowHeight
@@ -352,7 +345,6 @@ Public Class DrawWeldTables
         gr.DrawString(Format(weld.aaL, "#0.0") + "/" + Format(weld.aaR, "#0.0") + " mm", Font, GlobalWritePrint.Blackbrush, Col(1), Row)
         Row += RowHeight
 
-        Dim str As String
 
         If weld.respSimplified Then
             gr.DrawString("UF = ", Font, GlobalWritePrint.Blackbrush, Col(0), Row)
@@ -431,10 +423,7 @@ Public Class DrawWeldTables
         r.Width = bmpA.Width
 
         Dim BasePoint, Col10 As Single
-        Dim len As Single
-        Dim s As String
         Dim maxCol As Integer
-        Dim x() As Single
         ' Type 1 needs four data columns and every other type five, as in the headings below;
         ' Col10 divides the bitmap width evenly among them.
         If weld.type = GlobalSetupSteelWeld.sWtype.V Then
@@ -451,7 +440,6 @@ Public Class DrawWeldTables
 
 
 
-        Dim sa As SizeF
 
         ' Adds maxCol+1 positions, so Col(maxCol) marks the right end of the last column and ends
         ' the header rule. Example: type 1 on a 1000-pixel bitmap gives Col10 = 250 and Col(4) =
@@ -515,7 +503,6 @@ Public Class DrawWeldTables
         ' Draws the rule under the column headings, from the bitmap's left edge to Col(maxCol).
         gr.DrawLine(GlobalWritePrint.BlackPen1, 0, Row, Col(maxCol), Row)
 
-        len = 100 ' cm
 
         For i = 0 To weldRes.Count - 1
 
@@ -570,14 +557,8 @@ Public Class DrawWeldTables
         PrepareDrawBasic()
 
         Dim i As Integer
-        Dim r As RectangleF
-        r.Height = RowHeight
-        r.Width = bmpA.Width
 
         Dim BasePoint, Col10 As Single
-        Dim len As Single
-        Dim s As String
-        Dim x() As Single
 
         ' Four column widths and five positions, though only Col(0) and Col(1) are used for the
         ' label/value pairs.
@@ -587,7 +568,6 @@ Public Class DrawWeldTables
 
         ' calculate xpos values
 
-        Dim sa As SizeF
 
         For i = 0 To 4
             Col.Add(BasePoint)
@@ -663,9 +643,6 @@ Public Class DrawWeldTables
         r.Width = bmpA.Width
 
         Dim BasePoint, Col10 As Single
-        Dim len As Single
-        Dim s As String
-        Dim x() As Single
 
         Col10 = bmpA.Width / 4
 
@@ -673,7 +650,6 @@ Public Class DrawWeldTables
 
         ' calculate xpos values
 
-        Dim sa As SizeF
 
         For i = 0 To 4
             Col.Add(BasePoint)
@@ -710,13 +686,9 @@ Public Class DrawWeldTables
         ' headings are drawn.
         gr.DrawLine(GlobalWritePrint.BlackPen1, 0, Row, Col(4), Row)
 
-        len = 100 ' cm
         ' dint is the weld length for the current row; it starts at 50 and grows by 50 after each
         ' row, so the last row (i = 9) shows 500.
         Dim dint As Single = 50
-        Dim F, V As Single
-        F = 0
-        V = 0
         For i = 0 To 9
             If i Mod 2 = 0 Then
             Else
@@ -749,10 +721,7 @@ Public Class DrawWeldTables
     Public Sub DrawJointTable(ByVal screen As Boolean, ByVal prof As GlobalProfile.sProf, ByVal weldJoint As GlobalWeld.sWeldJoint,
                               ByVal weld1 As GlobalWeld.sWeld, ByVal weld2 As GlobalWeld.sWeld)
 
-        Dim r As RectangleF
         PrepareDrawBasic()
-        r.Height = RowHeight
-        r.Width = bmpA.Width
 
         Dim BasePoint, Col10, Colsx As Single
         ' Ten equal column widths with eleven positions. The left block uses Col(0) to Col(3), the
@@ -789,7 +758,7 @@ Public Class DrawWeldTables
         gr.DrawString(GlobalProfile.ProfWeld.MatName, Font, GlobalWritePrint.Blackbrush, Col(1), Row)
         Row += RowHeight
         gr.DrawString("fuk/beataw = ", Font, GlobalWritePrint.Blackbrush, Col(0), Row)
-        Dim s, sig As String
+        Dim s As String
         s = Format(GlobalProfile.ProfWeld.fuk, "#0") + " MPa /"
         s += Format(prof.betaweld, "#0.00")
         gr.DrawString(s, Font, GlobalWritePrint.Blackbrush, Col(1), Row)

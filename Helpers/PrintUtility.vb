@@ -38,8 +38,6 @@ Public MustInherit Class PrintUtility
         prgr.Clear(Color.White)
     End Sub
     Sub New(e As PrintPageEventArgs, FontSz As Integer)
-        Dim tname As String
-
         pr = e
         ' The global font size is stored before PreparePrint runs, because PreparePrint builds its
         ' four fonts from it.
@@ -120,8 +118,5 @@ Public MustInherit Class PrintUtility
 
     End Sub
     Sub PrintListview(frm As Form)
-        Dim j As Integer
-
-        Dim tempstring(j) As Single
     End Sub
 End Class

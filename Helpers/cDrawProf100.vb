@@ -3,7 +3,6 @@ Imports System.Drawing
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
 Imports Globals
-Imports CDraw
 
 Public Class cDrawProf100
     Inherits cDrawUtility
@@ -27,7 +26,6 @@ Public Class cDrawProf100
         prof.zmin = 0
         PrepareDrawRect(prof)
 
-        prof.hmax = prof.hmax
         Dim bDraw As Boolean
         ' Each Prepare call fills path, and path2 for hollow sections. That outline is then
         ' hatched with Prof100Hatch and stroked in blue. An Id outside these cases draws no

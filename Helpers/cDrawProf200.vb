@@ -3,7 +3,6 @@ Imports System.Drawing
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Imaging
 Imports Globals
-Imports CDraw
 ''' <summary>
 ''' Draws plate sections as a set of rectangles rather than a path, then adds dimensions or the
 ''' DrawProfEff output.

@@ -162,11 +162,7 @@ Public Class cDrawProf400
         ' the base class.
         PrepareDrawProfile(GlobalProfile.Prof, 0)
 
-        Dim cx, cy As Single
-
         'Local Y and z are equal to GLOBAL y and z
-        cx = 0
-        cy = 0
 
         ' Rectangle takes integers, so the scaled plate size is converted and rounded. The plate
         ' is centred on x = 0 and starts at y = 0.

@@ -215,7 +215,6 @@ Public Class cDrawProfWeld
             ' PrepareDrawRect, not as a path.
             Case 201, 202, 210, 220, 221 'Connection End Plate I- or H-section with cope hole
 
-                prof.ymax = prof.ymax
                 PrepareDrawRect(prof)
                 gr.FillRectangles(ProfWeldHatch, Rect)
                 gr.DrawRectangles(BlackPen0, Rect)
@@ -385,7 +384,6 @@ Public Class cDrawProfWeld
         Dim i1 As Single
 
 
-        Dim ua, ub As Single
 
         'First Fag Flange
 
@@ -592,7 +590,6 @@ Public Class cDrawProfWeld
     Public Sub DrawProf300View(ByRef prof As sProf)
 
 
-        Dim ua, ub As Single
 
         'First Fag Flange
 

@@ -291,7 +291,6 @@ Public Class cDrawWeld
         gr.DrawLine(BlackPen2, 0, 0, lx, 0)
         Dim i As Integer
         Dim textnow As String
-        Dim rsize As SizeF
         Dim x, y As Single
 
         ' Six horizontal grid lines labelled 0.2 to 1.2 and ten vertical ones labelled 0.1 to 1.0,
@@ -310,14 +309,12 @@ Public Class cDrawWeld
         Next
 
         textnow = "2a / t"
-        rsize = gr.MeasureString(textnow, Font)
         x = lx + Gap05
         y = 0.5 * FontHeight
 
         gr.DrawString(textnow, Font, Blackbrush, x, y)
 
         textnow = "z / t"
-        rsize = gr.MeasureString(textnow, Font_A10)
         x = 0
         y = -ly - FontHeight - Gap02
         gr.DrawString(textnow, Font, Blackbrush, x, y)

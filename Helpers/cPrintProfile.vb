@@ -98,7 +98,6 @@ Public Class cPrintProfile
         GlobalWritePrint.A4.Row += GlobalWritePrint.A4.RowHeight_A10
     End Sub
     Public Sub PrintProfMaterial()
-        Dim j As Integer = 0
         Dim tname As String
 
         GlobalWritePrint.A4.Row += GlobalWritePrint.A4.RowHeight_A8
@@ -151,14 +150,12 @@ Public Class cPrintProfile
     End Sub
     Public Sub PrintProfDimension502()
         Dim j As Integer = 0
-        Dim tname As String
 
         GlobalWritePrint.A4.Row += GlobalWritePrint.A4.RowHeight_A8
         GlobalWritePrint.A4.gy = GlobalWritePrint.A4.Row
         prgr.DrawString("Dimensions:", GlobalWritePrint.Font_A8b, GlobalWritePrint.Blackbrush, GlobalWritePrint.A4.Col4(1), GlobalWritePrint.A4.Row)
         GlobalWritePrint.A4.Row += GlobalWritePrint.A4.RowHeight_A8
 
-        tname = "Node: "
         ' The node table uses the first four twelfth-width columns, each dx12 wide, for node
         ' number, Y, Z and t.
         prgr.DrawString("Node", GlobalWritePrint.Font_T8, GlobalWritePrint.Blackbrush, GlobalWritePrint.A4.Col12(1), GlobalWritePrint.A4.Row)

@@ -274,8 +274,6 @@ Public Class cPrintWeld
 
     Public Sub PrintWeldMaterial()
 
-        Dim dx As Integer = 0
-
         Dim s As String
 
         '######################################################

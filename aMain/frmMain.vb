@@ -149,7 +149,6 @@ Public Class frmMain
     End Sub
 
     Private Sub frmMain_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim l As Single = LeftPanel
         ' GetRecentFiles runs here and again after each open and save-as, each time after the call
         ' that records the file.
         GetRecentFiles()
@@ -186,7 +185,6 @@ Public Class frmMain
                 treeMain.SelectedNode = SearchTheTreeView(treeMain, "Weld-Fatigue")
             Case enumProgramNumbers.Weld50_4
                 treeMain.SelectedNode = SearchTheTreeView(treeMain, "Weld-Joint")
-            Case Else
 
         End Select
 
@@ -200,9 +198,7 @@ Public Class frmMain
     ''' list.
     ''' </summary>
     Private Sub SetupGUI()
-        Dim ua As SizeF
         Dim grg As Graphics = Me.CreateGraphics
-        Dim LoadCase As Integer = 0
 
         Me.TabTables.TabPages(0).Text = "Moment"
         Me.TabTables.TabPages(1).Text = "Overlap and deflection"
@@ -400,7 +396,6 @@ ErrH:
         ElseIf Err.Number = 53 Then
             MsgBox("can't find file - ")
         ElseIf Err.Number = 62 Then  'catch the error
-        Else
         End If
 
     End Sub
@@ -430,7 +425,6 @@ ErrH:
         ElseIf Err.Number = 53 Then
             MsgBox("can't find file - ")
         ElseIf Err.Number = 62 Then  'catch the error
-        Else
         End If
 
     End Sub
@@ -587,7 +581,6 @@ ErrH:
         ElseIf Err.Number = 53 Then
             MsgBox("can't find file - ")
         ElseIf Err.Number = 62 Then  'catch the error
-        Else
         End If
 
     End Sub
@@ -614,7 +607,6 @@ ErrH:
         ElseIf Err.Number = 53 Then
             MsgBox("can't find file - ")
         ElseIf Err.Number = 62 Then  'catch the error
-        Else
         End If
 
     End Sub
@@ -742,7 +734,6 @@ ErrH:
     End Sub
 
     Private Sub SplitContainer1_Panel1_Paint(sender As Object, e As PaintEventArgs) Handles SplitContainer1.Panel1.Paint
-        aaa = aaa
 
     End Sub
     Private Sub MaterialMenuItem_Click(sender As Object, e As EventArgs)
@@ -1032,7 +1023,6 @@ ErrH:
 
     End Sub
     Private Sub picWeldJoint_Paint(sender As Object, e As PaintEventArgs)
-        aaa = aaa
     End Sub
 
     Private Sub picWeldJoint_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs)
@@ -1338,7 +1328,6 @@ ErrH:
                 Me.SplitContainerUD.Panel2.Controls.Add(SplitContainerUDPage2)
                 SplitContainerUDPage2.Show()
 
-            Case Else
 
         End Select
 
@@ -1405,8 +1394,5 @@ ErrH:
     Private Sub frmMain_Activated(sender As Object, e As EventArgs) Handles MyBase.Activated
 
 
-        If respSection = True And respProgram = 504 Then
-            A = A
-        End If
     End Sub
 End Class
