@@ -43,20 +43,20 @@ Public Class DrawWeldTables
         ' method or their caller having done the basic drawing setup.
         PrepareDrawBasic()
 
-        Dim ext10 As Single
-        Dim AA, Col10 As Single
+        Dim BasePoint As Single
+        Dim Col10 As Single
         ' Splits the bitmap width into four column widths; six positions are added, so Col(4) and
         ' Col(5) lie at or past the right edge. Example: an 800-pixel-wide bitmap with Ext10 of 10
         ' gives positions 10, 210, 410, 610, 810 and 1010.
         Col10 = bmpA.Width / 4
 
-        ext10 = Me.Ext10
+        BasePoint = Ext10
 
         ' Col is appended to, not replaced, and only Col(0) and Col(1) are read afterwards, so
         ' labels and values land at the first two positions in the list.
         For i = 0 To 5
-            Col.Add(ext10)
-            ext10 += Col10
+            Col.Add(BasePoint)
+            BasePoint += Col10
         Next
         ' header
         Row = 0
@@ -121,16 +121,16 @@ Public Class DrawWeldTables
 
         Dim i As Integer
 
-        Dim ext10, Col10 As Single
+        Dim BasePoint, Col10 As Single
         Dim sa As SizeF
         Col10 = bmpA.Width / 4
-        ext10 = Me.Ext10
+        BasePoint = Ext10
         ' Another six positions are appended after the ones DrawDetailTable added; indices 0 and 1
         ' still refer to the earliest entries, so when the list already holds values these new
         ' ones do not move any text.
         For i = 0 To 5
-            Col.Add(ext10)
-            ext10 += Col10
+            Col.Add(BasePoint)
+            BasePoint += Col10
         Next
         Dim s As String
         ' header
@@ -287,13 +287,12 @@ Public Class DrawWeldTables
 
         Dim i As Integer
 
-        Dim ext10, Col10 As Single
-        Dim AA As SizeF
+        Dim BasePoint, Col10 As Single
         Col10 = bmpA.Width / 4
-        ext10 = Me.Ext10
+        BasePoint = Ext10
         For i = 0 To 5
-            Col.Add(ext10)
-            ext10 += Col10
+            Col.Add(BasePoint)
+            BasePoint += Col10
         Next
         Dim s As String
         ' header
@@ -723,7 +722,7 @@ Public Class DrawWeldTables
 
         PrepareDrawBasic()
 
-        Dim BasePoint, Col10, Colsx As Single
+        Dim BasePoint, Col10 As Single
         ' Ten equal column widths with eleven positions. The left block uses Col(0) to Col(3), the
         ' weld details use Col(5) and Col(7), and the results use Col(0)/Col(1) or Col(5)/Col(6).
         Col10 = bmpA.Width / 10

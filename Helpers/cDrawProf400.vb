@@ -113,8 +113,8 @@ Public Class cDrawProf400
                     DrawDim(-SCF * GlobalProfile.Prof.b1 / 2, -Ext20, SCF * GlobalProfile.Prof.b1, "H", "b1")
                     ' The h dimension clears whichever flange is wider. With b1 = 200 and b2 =
                     ' 300, it sits at SCF*150 + Ext20.
-                    Dim bmA As Single = Math.Max(GlobalProfile.Prof.b1, GlobalProfile.Prof.b2)
-                    DrawDim(SCF * bmA / 2 + Ext20, 0, SCF * GlobalProfile.Prof.h, "V", "h")
+                    Dim bb As Single = Math.Max(GlobalProfile.Prof.b1, GlobalProfile.Prof.b2)
+                    DrawDim(SCF * bb / 2 + Ext20, 0, SCF * GlobalProfile.Prof.h, "V", "h")
                     DrawDim(-SCF * GlobalProfile.Prof.tw / 2, SCF * GlobalProfile.Prof.h / 4, SCF * GlobalProfile.Prof.tw, "HR", "tw")
                     ' The tf1 and tf2 labels sit just outside the left tip of their own flange,
                     ' one at the top edge and one at the bottom edge.
@@ -133,8 +133,8 @@ Public Class cDrawProf400
                     ' "#0" and thicknesses with "#0.0".
                     DrawDim(-SCF * GlobalProfile.Prof.b2 / 2, SCF * GlobalProfile.Prof.h + Ext20, SCF * GlobalProfile.Prof.b2, "H", Format(GlobalProfile.Prof.b2, "#0"))
                     DrawDim(-SCF * GlobalProfile.Prof.b1 / 2, -Ext20, SCF * GlobalProfile.Prof.b1, "H", Format(GlobalProfile.Prof.b1, "#0"))
-                    Dim bmA As Single = Math.Max(GlobalProfile.Prof.b1, GlobalProfile.Prof.b2)
-                    DrawDim(SCF * bmA / 2 + Ext20, 0, SCF * GlobalProfile.Prof.h, "V", Format(GlobalProfile.Prof.h, "#0"))
+                    Dim bb As Single = Math.Max(GlobalProfile.Prof.b1, GlobalProfile.Prof.b2)
+                    DrawDim(SCF * bb / 2 + Ext20, 0, SCF * GlobalProfile.Prof.h, "V", Format(GlobalProfile.Prof.h, "#0"))
                     DrawDim(-SCF * GlobalProfile.Prof.tw / 2, SCF * GlobalProfile.Prof.h / 4, SCF * GlobalProfile.Prof.tw, "HR", Format(GlobalProfile.Prof.tw, "#0.0"))
                     DrawDim(-SCF * GlobalProfile.Prof.b1 / 2 - Ext15, 0, SCF * GlobalProfile.Prof.tf1, "VD", Format(GlobalProfile.Prof.tf1, "#0.0"))
                     DrawDim(-SCF * GlobalProfile.Prof.b2 / 2 - Ext15, SCF * (GlobalProfile.Prof.h - GlobalProfile.Prof.tf2), SCF * GlobalProfile.Prof.tf2, "VU", Format(GlobalProfile.Prof.tf2, "#0.0"))

@@ -676,8 +676,8 @@ Public Class cDrawProfWeld
                 ' The horizontal offset is fixed at 0, so y is used as it is. For example, SCF =
                 ' 2, zmin = 0 and a weld at y = −50, z = 0, b = 100, h = 5 give RectangleF(−100,
                 ' 0, 200, 10).
-                Dim ksks As Single = 0
-                Dim myy As Single = prof.zmin
+                Dim y0 As Single = 0
+                Dim z0 As Single = prof.zmin
 
                 For ii = 0 To prof.RectWeld.Count - 1
                     ' Each pass resizes Rect to ii + 1 elements, so after the loop it holds
@@ -685,8 +685,8 @@ Public Class cDrawProfWeld
                     ' Rect keeps whatever it held before.
                     ReDim Preserve Rect(ii)
                     Rect(ii) = New RectangleF(
-                        SCF * (prof.RectWeld(ii).y - ksks),
-                        SCF * (prof.RectWeld(ii).z - myy),
+                        SCF * (prof.RectWeld(ii).y - y0),
+                        SCF * (prof.RectWeld(ii).z - z0),
                         SCF * (prof.RectWeld(ii).b),
                         SCF * (prof.RectWeld(ii).h))
                 Next

@@ -157,7 +157,7 @@ Public Class cDrawWeld
         Dim textnow As String
         Dim brush1 As SolidBrush
         Dim r, r1, r2 As Single
-        Dim i, idiameter As Integer
+        Dim i, tCurve As Integer
 
         ' The 50 mm curve is drawn in full. The other curves draw only segments that start at x <
         ' 1, so they stop at the chart's right edge.
@@ -182,10 +182,10 @@ Public Class cDrawWeld
 
         ' The weld's own curve is picked by its thickness rounded by CInt; for example, 12.4 mm
         ' uses curve 12. It is drawn in black over the reference curves.
-        idiameter = CInt(weld.t)
-        For i = 0 To WeldFatList(idiameter).Count - 2
-            If WeldFatList(idiameter)(i).x < 1 Then
-                gr.DrawLine(BlackPen1, ScX * WeldFatList(idiameter)(i).x, -ScY * WeldFatList(idiameter)(i).y, ScX * WeldFatList(idiameter)(i + 1).x, -ScY * WeldFatList(idiameter)(i + 1).y)
+        tCurve = CInt(weld.t)
+        For i = 0 To WeldFatList(tCurve).Count - 2
+            If WeldFatList(tCurve)(i).x < 1 Then
+                gr.DrawLine(BlackPen1, ScX * WeldFatList(tCurve)(i).x, -ScY * WeldFatList(tCurve)(i).y, ScX * WeldFatList(tCurve)(i + 1).x, -ScY * WeldFatList(tCurve)(i + 1).y)
             End If
         Next
 
@@ -194,7 +194,7 @@ Public Class cDrawWeld
         DrawTextBox(textnow, 0.3 * lx - tsize.Width - Gap03, -0.9 * ly, "R", "W")
         ' The leader runs from the label to point 12 of the weld's curve, so that curve needs at
         ' least 13 points.
-        gr.DrawLine(BlackPen1, ScX * WeldFatList(idiameter)(12).x, -ScY * WeldFatList(idiameter)(12).y, 0.3F * lx, -0.9F * ly)
+        gr.DrawLine(BlackPen1, ScX * WeldFatList(tCurve)(12).x, -ScY * WeldFatList(tCurve)(12).y, 0.3F * lx, -0.9F * ly)
 
         ' The arrows turn 45° about (0.4lx, -0.4ly). With y pointing down on screen, the rotated
         ' +x points down-right, so the "R" arrow points toward the root failure label at lower

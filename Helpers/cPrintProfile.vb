@@ -186,46 +186,46 @@ Public Class cPrintProfile
     Public Sub PrintProfProperty()
         Dim j As Integer
         Dim tname As String
-        Dim x As Integer
+        Dim y As Integer
 
         GlobalWritePrint.A4.Row += GlobalWritePrint.A4.RowHeight_A8
 
         prgr.DrawString("Property:", GlobalWritePrint.Font_A8b, GlobalWritePrint.Blackbrush, GlobalWritePrint.A4.Col4(1), GlobalWritePrint.A4.Row)
         ' A local row counter is used so A4.Row stays at the heading row, which PrintProfCapacity
         ' reuses to start its column level with this one.
-        x = GlobalWritePrint.A4.Row
-        x += GlobalWritePrint.A4.RowHeight_A8
+        y = GlobalWritePrint.A4.Row
+        y += GlobalWritePrint.A4.RowHeight_A8
         j = 0
         Do Until j >= GlobalProfile.Prof.propRecord.Count
             tname = GlobalProfile.Prof.propRecord(j).Symbol
             tname += GlobalProfile.Prof.propRecord(j).Value
-            prgr.DrawString(tname, GlobalWritePrint.Font_T8, GlobalWritePrint.Blackbrush, GlobalWritePrint.A4.Col4(1), x)
-            x += GlobalWritePrint.A4.RowHeight_A8
+            prgr.DrawString(tname, GlobalWritePrint.Font_T8, GlobalWritePrint.Blackbrush, GlobalWritePrint.A4.Col4(1), y)
+            y += GlobalWritePrint.A4.RowHeight_A8
             j += 1
         Loop
     End Sub
     Public Sub PrintProfCapacity()
         Dim j As Integer
         Dim tname As String
-        Dim x As Integer
+        Dim y As Integer
 
         ' Starts at the unchanged Row left by PrintProfProperty, so "Capacity:" lines up with
         ' "Property:" one quarter-column to the right.
         prgr.DrawString("Capacity:", GlobalWritePrint.Font_A8b, GlobalWritePrint.Blackbrush, GlobalWritePrint.A4.Col4(2), GlobalWritePrint.A4.Row)
-        x = GlobalWritePrint.A4.Row + GlobalWritePrint.A4.RowHeight_A8
+        y = GlobalWritePrint.A4.Row + GlobalWritePrint.A4.RowHeight_A8
         j = 0
 
         Do Until j >= GlobalProfile.Prof.capRecord.Count
             tname = GlobalProfile.Prof.capRecord(j).Symbol
             tname += GlobalProfile.Prof.capRecord(j).Value
-            prgr.DrawString(tname, GlobalWritePrint.Font_T8, GlobalWritePrint.Blackbrush, GlobalWritePrint.A4.Col4(2), x)
-            x += GlobalWritePrint.A4.RowHeight_A8
+            prgr.DrawString(tname, GlobalWritePrint.Font_T8, GlobalWritePrint.Blackbrush, GlobalWritePrint.A4.Col4(2), y)
+            y += GlobalWritePrint.A4.RowHeight_A8
             j += 1
         Loop
 
         ' Row continues below the capacity column only; if the property column is longer, later
         ' output starts above its end.
-        GlobalWritePrint.A4.Row = x
+        GlobalWritePrint.A4.Row = y
     End Sub
 
 End Class
