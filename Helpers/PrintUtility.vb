@@ -56,10 +56,6 @@ Public MustInherit Class PrintUtility
         prgr.SmoothingMode = SmoothingMode.AntiAlias
         prgr.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
         prgr.TextContrast = 12
-        prgr.CompositingQuality = Drawing2D.CompositingQuality.HighQuality
-        prgr.SmoothingMode = SmoothingMode.AntiAlias
-        prgr.TextRenderingHint = TextRenderingHint.ClearTypeGridFit
-        prgr.TextContrast = 12
 
         ' All four Times New Roman fonts share the current global size and differ only in bold or
         ' underline style.
